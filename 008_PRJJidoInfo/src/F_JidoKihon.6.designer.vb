@@ -1,0 +1,85 @@
+Partial Class F_JidoKihon
+    Inherits ComControl.ComYorokuFormJ
+
+    Friend WithEvents pnlInfo1 As ComControl.ComYorokuPanel
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents pnlAddress As ComControl.ComYorokuPanel
+    Friend WithEvents pnlJido As ComControl.ComYorokuPanel
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ComYorokuPicture3 As ComControl.ComYorokuPicture
+    Friend WithEvents cmbSex As ComControl.ComYorokuCombobox
+    Friend WithEvents edtName As ComControl.ComYorokuEdit
+    Friend WithEvents pnlRenraku As ComControl.ComYorokuPanel
+    Friend WithEvents cmbRenraku2 As ComControl.ComYorokuCombobox
+    Friend WithEvents edtTelKin2 As ComControl.ComYorokuEdit
+    Friend WithEvents Label38 As System.Windows.Forms.Label
+    Friend WithEvents cmbRenraku1 As ComControl.ComYorokuCombobox
+    Friend WithEvents edtTelKin1 As ComControl.ComYorokuEdit
+    Friend WithEvents Label41 As System.Windows.Forms.Label
+    Friend WithEvents Label43 As System.Windows.Forms.Label
+    Friend WithEvents ComYorokuPicture9 As ComControl.ComYorokuPicture
+    Friend WithEvents pnlKyoudai As ComControl.ComYorokuPanel
+    Friend WithEvents lblNoKyoudai As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents lblKyoudai As System.Windows.Forms.Label
+    Friend WithEvents Label37 As System.Windows.Forms.Label
+    Friend WithEvents ComYorokuPicture7 As ComControl.ComYorokuPicture
+    Friend WithEvents pnlHogo As ComControl.ComYorokuPanel
+    Friend WithEvents ediHogosya As ComControl.ComYorokuEdit
+    Friend WithEvents edtFHogosya As ComControl.ComYorokuEdit
+    Friend WithEvents Label44 As System.Windows.Forms.Label
+    Friend WithEvents ComYorokuPicture8 As ComControl.ComYorokuPicture
+    Friend WithEvents cmbChiku As ComControl.ComYorokuCombobox
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents edtEMail As ComControl.ComYorokuEdit
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents edtTel As ComControl.ComYorokuEdit
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents edtAddress1 As ComControl.ComYorokuEdit
+    Friend WithEvents edtPostNumber As ComControl.ComYorokuMaskedEdit
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents ComYorokuPicture6 As ComControl.ComYorokuPicture
+    Friend WithEvents numSeinen As ComControl.ComYorokuEdit
+    Friend WithEvents edtFName As ComControl.ComYorokuEdit
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents numSeihi As ComControl.ComYorokuEdit
+    Friend WithEvents Label15 As System.Windows.Forms.Label
+    Friend WithEvents numSeiTuki As ComControl.ComYorokuEdit
+    Friend WithEvents Label14 As System.Windows.Forms.Label
+    Friend WithEvents pnlHeader As System.Windows.Forms.Panel
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents lblPageNo As System.Windows.Forms.Label
+    Friend WithEvents btnNext As ComControl.ComYorokuButton
+    Friend WithEvents btnPrev As ComControl.ComYorokuButton
+    Friend WithEvents lblComment As System.Windows.Forms.Label
+    Friend WithEvents pnlBtn As System.Windows.Forms.Panel
+    Friend WithEvents btnExcel As ComControl.ComYorokuButton
+    Friend WithEvents btnPrint As ComControl.ComYorokuButton
+    Friend WithEvents btnDelete As ComControl.ComYorokuButton
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+
+    Friend WithEvents btnPage1 As ComControl.ComYorokuButton
+    Friend WithEvents pnlInfo2 As ComControl.ComYorokuPanel
+    Friend WithEvents pnlKumi As ComControl.ComYorokuPanel
+    Friend WithEvents numSyuseki1 As ComControl.ComYorokuEdit
+    Friend WithEvents numSyuseki2 As ComControl.ComYorokuEdit
+    Friend WithEvents numSyuseki3 As ComControl.ComYorokuEdit
+    Friend WithEvents numSyuseki4 As ComControl.ComYorokuEdit
+
+    Friend WithEvents numSyuseki6 As ComControl.ComYorokuEdit
+    Friend WithEvents cmbKumi4 As ComControl.ComYorokuCombobox
+    Friend WithEvents cmbKumi3 As ComControl.ComYorokuCombobox
+    Friend WithEvents cmbKumi2 As ComControl.ComYorokuCombobox
+    Friend WithEvents cmbKumi1 As ComControl.ComYorokuCombobox
+
+    Friend WithEvents lblBan6 As System.Windows.Forms.Label
+    Friend WithEvents lblKumi6 As System.Windows.Forms.Label
+    Friend WithEvents lblGakunen6 As System.Windows.Forms.Label
+    Friend WithEvents lblNendo6 As System.Windows.Forms.Label
+    Friend WithEvents lblBan5 As System.Windows.Forms.Label
+    Friend WithEvents lblKumi5 As System.Windows.Forms.Label
+    Friend WithEvents lblGakunen5 As System.Windows.Forms.Label
+    Friend WithEvents lblNendo5 As System.Windows.Forms.Label
+    Friend WithEvents lblBan4 As System.Windows.Forms.Label
+    Friend WithEvents lblKumi4 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,53 @@
+Partial Class F_YorokuSakusei
+    Inherits ComControl.ComYorokuForm
+
+    Friend WithEvents btnPrint As System.Windows.Forms.Button
+    Friend WithEvents cmbScale As System.Windows.Forms.ComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents HScrollBar1 As System.Windows.Forms.HScrollBar
+    Friend WithEvents VScrollBar1 As System.Windows.Forms.VScrollBar
+    Friend WithEvents rdbDrawLine As System.Windows.Forms.RadioButton
+    Friend WithEvents rdbDrawRectangle As System.Windows.Forms.RadioButton
+    Friend WithEvents rdbLayout As System.Windows.Forms.RadioButton
+    Friend WithEvents ComboBox3 As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBox2 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents rdbDrawTable As System.Windows.Forms.RadioButton
+    Friend WithEvents cmbGrid As System.Windows.Forms.ComboBox
+    Friend WithEvents rdbCellEdit As System.Windows.Forms.RadioButton
+    Friend WithEvents txtCellText As System.Windows.Forms.TextBox
+    Friend WithEvents Panel5 As System.Windows.Forms.Panel
+    Friend WithEvents ComboBox5 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents pnlVAlignment As System.Windows.Forms.Panel
+    Friend WithEvents rdbVAlignment3 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdbVAlignment2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdbVAlignment1 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents numFontSize As Yoroku.YorokuControls.YorokuSingle
+    Friend WithEvents boxLineStyle As Yoroku.YorokuControls.LineStyleBox
+    Friend WithEvents btnSave1 As ComControl.ComButton
+    Friend WithEvents btnSave2 As ComControl.ComButton
+    Friend WithEvents chkCombine As System.Windows.Forms.CheckBox
+    Friend WithEvents Panel3 As System.Windows.Forms.Panel
+    Friend WithEvents rdbPage3 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdbPage2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdbPage1 As System.Windows.Forms.RadioButton
+    Friend WithEvents txtDummy As System.Windows.Forms.TextBox
+    Friend WithEvents rdbDrawLabel As System.Windows.Forms.RadioButton
+    Friend WithEvents rdbVAlignment4 As System.Windows.Forms.RadioButton
+    Friend WithEvents numVIndent As Yoroku.YorokuControls.YorokuNumber
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Panel4 As System.Windows.Forms.Panel
+    Friend WithEvents numHIndent As Yoroku.YorokuControls.YorokuNumber
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents rdbHAlignment4 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdbHAlignment3 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdbHAlignment2 As System.Windows.Forms.RadioButton
+    Friend WithEvents rdbHAlignment1 As System.Windows.Forms.RadioButton
+    Friend WithEvents chkVertical As ComControl.ComCheckBox
+    Friend WithEvents chkFontStyle3 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkFontStyle2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chkFontStyle1 As System.Windows.Forms.CheckBox
+End Class
