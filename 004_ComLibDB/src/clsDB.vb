@@ -266,6 +266,48 @@ Public Class clsDB
         Return iCount
     End Function
 
+    ''' <summary>
+    ''' 値をパラメータ(@p0, @p1 …)で渡してSQLを実行する
+    ''' </summary>
+    Public Function Execute(ByVal sSql As String, ByVal ParamArray values() As Object) As Integer
+        Using cmd As SQLite.SQLiteCommand = CreateCommand(sSql, values)
+            Try
+                Return cmd.ExecuteNonQuery()
+            Catch ex As Exception
+                ComShare.clsUtil.outSqlError(sSql, ex.Message)
+                Throw
+            End Try
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' 値をパラメータ(@p0, @p1 …)で渡してDataTableを取得する
+    ''' </summary>
+    Public Function Fill(ByVal sSql As String, ByVal ParamArray values() As Object) As DataTable
+        Using cmd As SQLite.SQLiteCommand = CreateCommand(sSql, values)
+            Using da As New SQLite.SQLiteDataAdapter(cmd)
+                Try
+                    Dim dt As New DataTable
+                    da.Fill(dt)
+                    Return dt
+                Catch ex As Exception
+                    ComShare.clsUtil.outSqlError(sSql, ex.Message)
+                    Throw
+                End Try
+            End Using
+        End Using
+    End Function
+
+    Private Function CreateCommand(ByVal sSql As String, ByVal values() As Object) As SQLite.SQLiteCommand
+        Dim cmd As SQLite.SQLiteCommand = _CNSL.CreateCommand()
+        cmd.CommandText = sSql
+        cmd.Transaction = _TransSL
+        For i As Integer = 0 To values.Length - 1
+            cmd.Parameters.AddWithValue("@p" & i.ToString, If(values(i), DBNull.Value))
+        Next
+        Return cmd
+    End Function
+
     Public Function IsConnected() As Boolean
         If _CNSL Is Nothing Then
             Return False
