@@ -501,7 +501,7 @@ Public Class ComYorokuFormW
         End If
 
         ' The backup runs before Close, while the form and its data still exist.
-        ComShare.Backup.Backup(Me)
+        ComShare.Backup.Execute(Me)
 
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
         Me.Close()

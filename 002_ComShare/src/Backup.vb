@@ -139,9 +139,9 @@ Public Class Backup
 
         'データベースの整合性チェックを行う
         Select Case DB.CheckDB(strDB, False)
-            ' A format error means the file is not a backup; any other non-normal result is
+            ' A file that is not a database is not a backup; any other non-normal result is
             ' reported as damage.
-            Case (ComLib.DB.clsDB.チェック結果.フォーマットエラー)
+            Case (ComLib.DB.clsDB.チェック結果.ＤＢ以外)
                 ComControl.ComYorokuMessageA.ShowMessage(objFrm, "バックアップからの復元", "指定されたデータベースは{1}のバックアップではありません。", strDB, GL.clsGlobal.G_Title)
                 Return False
             Case Is <> ComLib.DB.clsDB.チェック結果.正常
