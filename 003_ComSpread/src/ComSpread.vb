@@ -982,7 +982,7 @@ Public Class ComSpread
         ' same object to every row, so changing it affects the whole column.
         For Each ct2 As ComColumnType In ColumnList
             Select Case ct2.ColumnType
-                Case ComColumnType.Enum列タイプ.ラベル
+                Case ComColumnType.Enum列タイプ.テキスト
                     If ct2.Vertical Then
                         Dim CellType As New ComVerticalTextCell
                         CellType.MaxLength = ct2.MaxLength
@@ -1378,7 +1378,7 @@ Public Class ComSpread
         For i As Integer = 1 To ColumnList.Count
             c = ColumnList(i - 1)
             Select Case c.ColumnType
-                Case ComColumnType.Enum列タイプ.ラベル,
+                Case ComColumnType.Enum列タイプ.テキスト,
                     ComColumnType.Enum列タイプ.評価,
                     ComColumnType.Enum列タイプ.評定,
                     ComColumnType.Enum列タイプ.記録

@@ -38,7 +38,7 @@ Namespace FarPoint.Win
             Me.Color = color
         End Sub
 
-        Public ReadOnly Property Color As Color
+        Friend ReadOnly Property Color As Color
     End Class
 
     ''' <summary>A border whose four sides are set one by one; Nothing leaves a side undrawn.</summary>
@@ -54,7 +54,7 @@ Namespace FarPoint.Win
 
         Public ReadOnly Property Left As ComplexBorderSide
         Public ReadOnly Property Top As ComplexBorderSide
-        Public ReadOnly Property Right As ComplexBorderSide
+        Friend ReadOnly Property Right As ComplexBorderSide
         Public ReadOnly Property Bottom As ComplexBorderSide
     End Class
 

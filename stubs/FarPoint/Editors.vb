@@ -129,8 +129,7 @@ Namespace FarPoint.Win
         Private _index As Integer = -1
         Private _marginTop As Integer = -1
         Private _border As IBorder
-        Private _popup As ToolStripDropDown
-        Private _list As ListBox
+        Private _list As ComboList
         Private ReadOnly _down As New HashSet(Of Keys)
 
         ''' <summary>Raised before the list opens; setting Cancel keeps it closed.</summary>
@@ -180,13 +179,13 @@ Namespace FarPoint.Win
 
         Public Property DroppedDown As Boolean
             Get
-                Return _popup IsNot Nothing AndAlso _popup.Visible
+                Return _list IsNot Nothing
             End Get
             Set(value As Boolean)
                 If value Then
                     ShowList()
-                ElseIf _popup IsNot Nothing Then
-                    _popup.Close()
+                Else
+                    CloseList()
                 End If
             End Set
         End Property
@@ -243,54 +242,48 @@ Namespace FarPoint.Win
             If Owner IsNot Nothing Then Owner.Invalidate()
         End Sub
 
-        ''' <summary>Opens the list below the cell unless a DropDown handler cancels.</summary>
+        ''' <summary>
+        ''' Opens the list below the cell unless a DropDown handler cancels. The list is a child of
+        ''' the form and never takes the focus: the editor keeps it and steers the list by keys.
+        ''' </summary>
         Friend Sub ShowList()
             If DroppedDown Then Return
             Dim e As New DropDownEventArgs()
             RaiseEvent DropDown(Me, e)
-            If e.Cancel OrElse Items.Length = 0 Then Return
-            _list = New ListBox() With {.IntegralHeight = False, .BorderStyle = BorderStyle.FixedSingle, .Font = Font}
-            _list.Items.AddRange(Items)
-            If _index >= 0 AndAlso _index < Items.Length Then _list.SelectedIndex = _index
-            Dim itemH = Math.Max(12, _list.ItemHeight)
-            _list.Size = New Size(Math.Max(60, Width + Spread.FpSpread.ComboButtonWidth + 4), Math.Min(Items.Length, 10) * itemH + 4)
-            Dim host As New ToolStripControlHost(_list) With {.AutoSize = False, .Size = _list.Size, .Margin = Padding.Empty, .Padding = Padding.Empty}
-            _popup = New ToolStripDropDown() With {.Padding = Padding.Empty, .AutoClose = True}
-            _popup.Items.Add(host)
-            AddHandler _list.MouseUp, AddressOf ListMouseUp
-            AddHandler _list.KeyDown, AddressOf ListKeyDown
-            AddHandler _popup.Closed, AddressOf PopupClosed
-            _popup.Show(Me, New Point(-2, Height + 1))
-            _list.Focus()
+            Dim host = TopLevelControl
+            If e.Cancel OrElse Items.Length = 0 OrElse host Is Nothing Then Return
+            _list = New ComboList(Me)
+            Dim h = Math.Min(Items.Length, ComboList.MaxVisible) * _list.ItemHeight + 2
+            Dim w = Math.Max(60, Width + Spread.FpSpread.ComboButtonWidth + 4)
+            Dim p = host.PointToClient(PointToScreen(New Point(-2, Height + 1)))
+            If p.Y + h > host.ClientSize.Height Then p.Y = Math.Max(0, host.PointToClient(PointToScreen(Point.Empty)).Y - h - 2)
+            _list.Bounds = New Rectangle(p.X, p.Y, w, h)
+            host.Controls.Add(_list)
+            _list.BringToFront()
         End Sub
 
-        Private Sub ListMouseUp(sender As Object, e As MouseEventArgs)
-            Dim i = _list.IndexFromPoint(e.Location)
-            If i >= 0 Then Pick(i)
-        End Sub
-
-        Private Sub ListKeyDown(sender As Object, e As KeyEventArgs)
-            If e.KeyCode = Keys.Enter OrElse e.KeyCode = Keys.Tab Then
-                If _list.SelectedIndex >= 0 Then Pick(_list.SelectedIndex) Else _popup.Close()
-                e.Handled = True
-            ElseIf e.KeyCode = Keys.Escape Then
-                _popup.Close()
-                e.Handled = True
-            End If
-        End Sub
-
-        Private Sub Pick(i As Integer)
-            SelectIndex(i)
-            If _popup IsNot Nothing Then _popup.Close()
-        End Sub
-
-        Private Sub PopupClosed(sender As Object, e As ToolStripDropDownClosedEventArgs)
-            Dim p = _popup
-            _popup = Nothing
+        Friend Sub CloseList()
+            Dim l = _list
+            If l Is Nothing Then Return
             _list = Nothing
-            If p IsNot Nothing AndAlso IsHandleCreated Then BeginInvoke(New MethodInvoker(AddressOf p.Dispose))
-            If Parent IsNot Nothing AndAlso CanFocus Then Focus()
+            If l.Parent IsNot Nothing Then l.Parent.Controls.Remove(l)
+            l.Dispose()
             If Owner IsNot Nothing Then Owner.EditorComboClosed(Me)
+        End Sub
+
+        Friend Sub Pick(i As Integer)
+            SelectIndex(i)
+            CloseList()
+        End Sub
+
+        Protected Overrides Sub OnLostFocus(e As EventArgs)
+            MyBase.OnLostFocus(e)
+            CloseList()
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then CloseList()
+            MyBase.Dispose(disposing)
         End Sub
 
         Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
@@ -319,17 +312,35 @@ Namespace FarPoint.Win
             _down.Add(e.KeyCode)
             MyBase.OnKeyDown(e)
             If e.Handled Then Return
-            If e.Alt AndAlso (e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up) Then
-                ShowList()
-            ElseIf e.KeyCode = Keys.Enter AndAlso e.Modifiers = Keys.None AndAlso Not Editable Then
-                ' Enter on a fixed list asks to open it; handlers of DropDown may refuse.
-                ShowList()
+            If _list IsNot Nothing AndAlso e.Modifiers = Keys.None AndAlso
+               (e.KeyCode = Keys.Up OrElse e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.PageUp OrElse e.KeyCode = Keys.PageDown) Then
+                _list.MoveBy(If(e.KeyCode = Keys.Up, -1, If(e.KeyCode = Keys.Down, 1, If(e.KeyCode = Keys.PageUp, -ComboList.MaxVisible, ComboList.MaxVisible))))
+            ElseIf _list IsNot Nothing AndAlso (e.KeyCode = Keys.Enter OrElse e.KeyCode = Keys.Tab) Then
+                ' Enter on a fixed list is offered to DropDown handlers as always (see below).
+                If e.KeyCode = Keys.Enter AndAlso Not Editable Then DropDownAllowedOnEnter()
+                If _list.Highlight >= 0 Then Pick(_list.Highlight) Else CloseList()
+            ElseIf _list IsNot Nothing AndAlso e.KeyCode = Keys.Escape Then
+                CloseList()
+            ElseIf e.Alt AndAlso (e.KeyCode = Keys.Down OrElse e.KeyCode = Keys.Up) Then
+                If _list Is Nothing Then ShowList() Else CloseList()
+            ElseIf e.KeyCode = Keys.Enter AndAlso e.Modifiers = Keys.None AndAlso Not Editable AndAlso Not DropDownAllowedOnEnter() Then
+                ' A DropDown handler refused the list on Enter: the key is used up here.
             ElseIf Owner Is Nothing OrElse Not Owner.ProcessEditorKey(Me, e) Then
                 Return
             End If
             e.Handled = True
             e.SuppressKeyPress = True
         End Sub
+
+        ''' <summary>
+        ''' Enter on a fixed list first offers to open it (raising DropDown). When a handler cancels,
+        ''' the key stops here; otherwise the list stays shut and Enter moves as the input map says.
+        ''' </summary>
+        Private Function DropDownAllowedOnEnter() As Boolean
+            Dim a As New DropDownEventArgs()
+            RaiseEvent DropDown(Me, a)
+            Return Not a.Cancel
+        End Function
 
         Protected Overrides Sub OnKeyUp(e As KeyEventArgs)
             If Not _down.Remove(e.KeyCode) Then Return
@@ -341,6 +352,86 @@ Namespace FarPoint.Win
             If e.Handled OrElse Editable OrElse Char.IsControl(e.KeyChar) Then Return
             SelectByPrefix(e.KeyChar.ToString())
             e.Handled = True
+        End Sub
+    End Class
+
+    ''' <summary>The drop-down list of an FpCombo: drawn items, picked by mouse or by the editor's keys.</summary>
+    Friend Class ComboList
+        Inherits Control
+
+        Friend Const MaxVisible As Integer = 12
+        Private ReadOnly _combo As FpCombo
+        Private _top As Integer
+        Friend Highlight As Integer
+
+        Friend Sub New(combo As FpCombo)
+            _combo = combo
+            Highlight = combo.SelectedIndex
+            SetStyle(ControlStyles.Selectable, False)
+            SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer, True)
+            Font = combo.Font
+            KeepVisible()
+        End Sub
+
+        Friend ReadOnly Property ItemHeight As Integer
+            Get
+                Return Font.Height + 4
+            End Get
+        End Property
+
+        Friend Sub MoveBy(delta As Integer)
+            Dim n = _combo.Items.Length
+            If n = 0 Then Return
+            Highlight = Math.Max(0, Math.Min(n - 1, If(Highlight < 0, 0, Highlight + delta)))
+            KeepVisible()
+            Invalidate()
+        End Sub
+
+        Private Sub KeepVisible()
+            If Highlight < 0 Then Return
+            If Highlight < _top Then _top = Highlight
+            If Highlight >= _top + MaxVisible Then _top = Highlight - MaxVisible + 1
+        End Sub
+
+        Private Function IndexAt(y As Integer) As Integer
+            Dim i = _top + (y - 1) \ ItemHeight
+            Return If(y >= 1 AndAlso i < _combo.Items.Length, i, -1)
+        End Function
+
+        Protected Overrides Sub OnPaint(e As PaintEventArgs)
+            Dim g = e.Graphics
+            g.FillRectangle(SystemBrushes.Window, ClientRectangle)
+            For k = 0 To MaxVisible - 1
+                Dim i = _top + k
+                If i >= _combo.Items.Length Then Exit For
+                Dim r As New Rectangle(1, 1 + k * ItemHeight, Width - 2, ItemHeight)
+                Dim hi = i = Highlight
+                If hi Then g.FillRectangle(SystemBrushes.Highlight, r)
+                TextRenderer.DrawText(g, _combo.Items(i), Font, r, If(hi, SystemColors.HighlightText, SystemColors.WindowText),
+                                      TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.NoPrefix)
+            Next
+            g.DrawRectangle(SystemPens.WindowFrame, 0, 0, Width - 1, Height - 1)
+        End Sub
+
+        Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
+            MyBase.OnMouseMove(e)
+            Dim i = IndexAt(e.Y)
+            If i >= 0 AndAlso i <> Highlight Then
+                Highlight = i
+                Invalidate()
+            End If
+        End Sub
+
+        Protected Overrides Sub OnMouseUp(e As MouseEventArgs)
+            MyBase.OnMouseUp(e)
+            Dim i = IndexAt(e.Y)
+            If i >= 0 Then _combo.Pick(i)
+        End Sub
+
+        Protected Overrides Sub OnMouseWheel(e As MouseEventArgs)
+            MyBase.OnMouseWheel(e)
+            _top = Math.Max(0, Math.Min(_combo.Items.Length - MaxVisible, _top - Math.Sign(e.Delta) * 3))
+            Invalidate()
         End Sub
     End Class
 

@@ -55,8 +55,8 @@ Namespace FarPoint.Win.Spread
         Friend Const DefaultColumnWidth As Single = 64
 
         Friend Owner As FpSpread
-        Private ReadOnly _rows As New List(Of RowData)
-        Private ReadOnly _cols As New List(Of ColumnData)
+        Private ReadOnly _rowList As New List(Of RowData)
+        Private ReadOnly _colList As New List(Of ColumnData)
         Private _frozenRows As Integer
         Private _frozenCols As Integer
         Private _activeRow As Integer
@@ -79,13 +79,13 @@ Namespace FarPoint.Win.Spread
         ''' <summary>Back to an empty 500 by 26 sheet with default settings.</summary>
         Public Sub Reset()
             BeforeStructure()
-            _rows.Clear()
+            _rowList.Clear()
             For i = 1 To 500
-                _rows.Add(New RowData())
+                _rowList.Add(New RowData())
             Next
-            _cols.Clear()
+            _colList.Clear()
             For i = 1 To 26
-                _cols.Add(New ColumnData())
+                _colList.Add(New ColumnData())
             Next
             _frozenRows = 0
             _frozenCols = 0
@@ -137,17 +137,17 @@ Namespace FarPoint.Win.Spread
 
         Public Property RowCount As Integer
             Get
-                Return _rows.Count
+                Return _rowList.Count
             End Get
             Set(value As Integer)
                 value = Math.Max(0, value)
-                If value = _rows.Count Then Return
+                If value = _rowList.Count Then Return
                 BeforeStructure()
-                If value < _rows.Count Then
-                    _rows.RemoveRange(value, _rows.Count - value)
+                If value < _rowList.Count Then
+                    _rowList.RemoveRange(value, _rowList.Count - value)
                 Else
-                    Do While _rows.Count < value
-                        _rows.Add(New RowData())
+                    Do While _rowList.Count < value
+                        _rowList.Add(New RowData())
                     Loop
                 End If
                 Changed(True)
@@ -156,22 +156,22 @@ Namespace FarPoint.Win.Spread
 
         Public Property ColumnCount As Integer
             Get
-                Return _cols.Count
+                Return _colList.Count
             End Get
             Set(value As Integer)
                 value = Math.Max(0, value)
-                If value = _cols.Count Then Return
+                If value = _colList.Count Then Return
                 BeforeStructure()
-                If value < _cols.Count Then
-                    _cols.RemoveRange(value, _cols.Count - value)
-                    For Each rd In _rows
+                If value < _colList.Count Then
+                    _colList.RemoveRange(value, _colList.Count - value)
+                    For Each rd In _rowList
                         For Each k In rd.Cells.Keys.Where(Function(c) c >= value).ToList()
                             rd.Cells.Remove(k)
                         Next
                     Next
                 Else
-                    Do While _cols.Count < value
-                        _cols.Add(New ColumnData())
+                    Do While _colList.Count < value
+                        _colList.Add(New ColumnData())
                     Loop
                 End If
                 Changed(True)
@@ -232,12 +232,14 @@ Namespace FarPoint.Win.Spread
             End Set
         End Property
 
-        ''' <summary>Moves the active cell without raising the leave and enter events.</summary>
+        ''' <summary>Moves the active cell without raising the leave and enter events; the selection
+        ''' becomes the active cell alone.</summary>
         Public Sub SetActiveCell(row As Integer, column As Integer)
             If Owner IsNot Nothing Then
                 Owner.SheetSetActive(Me, row, column)
             Else
                 SetActiveFields(row, column)
+                Selections.Clear()
             End If
         End Sub
 
@@ -266,17 +268,17 @@ Namespace FarPoint.Win.Spread
         Public Sub AddRows(row As Integer, count As Integer)
             If count <= 0 Then Return
             BeforeStructure()
-            row = Math.Max(0, Math.Min(row, _rows.Count))
+            row = Math.Max(0, Math.Min(row, _rowList.Count))
             For i = 1 To count
-                _rows.Insert(row, New RowData())
+                _rowList.Insert(row, New RowData())
             Next
             Changed(True)
         End Sub
 
         Friend Sub RemoveRows(row As Integer, count As Integer)
-            If row < 0 OrElse row >= _rows.Count OrElse count <= 0 Then Return
+            If row < 0 OrElse row >= _rowList.Count OrElse count <= 0 Then Return
             BeforeStructure()
-            _rows.RemoveRange(row, Math.Min(count, _rows.Count - row))
+            _rowList.RemoveRange(row, Math.Min(count, _rowList.Count - row))
             Changed(True)
         End Sub
 
@@ -322,25 +324,25 @@ Namespace FarPoint.Win.Spread
         End Sub
 
         Friend Function IsValidCell(r As Integer, c As Integer) As Boolean
-            Return r >= 0 AndAlso r < _rows.Count AndAlso c >= 0 AndAlso c < _cols.Count
+            Return r >= 0 AndAlso r < _rowList.Count AndAlso c >= 0 AndAlso c < _colList.Count
         End Function
 
         Friend Function GetRow(r As Integer) As RowData
-            If r < 0 OrElse r >= _rows.Count Then Return Nothing
-            Return _rows(r)
+            If r < 0 OrElse r >= _rowList.Count Then Return Nothing
+            Return _rowList(r)
         End Function
 
         Friend Function GetCol(c As Integer) As ColumnData
-            If c < 0 OrElse c >= _cols.Count Then Return Nothing
-            Return _cols(c)
+            If c < 0 OrElse c >= _colList.Count Then Return Nothing
+            Return _colList(c)
         End Function
 
         Friend Function GetCell(r As Integer, c As Integer, create As Boolean) As CellData
             If Not IsValidCell(r, c) Then Return Nothing
             Dim cd As CellData = Nothing
-            If Not _rows(r).Cells.TryGetValue(c, cd) AndAlso create Then
+            If Not _rowList(r).Cells.TryGetValue(c, cd) AndAlso create Then
                 cd = New CellData()
-                _rows(r).Cells(c) = cd
+                _rowList(r).Cells(c) = cd
             End If
             Return cd
         End Function
@@ -446,15 +448,20 @@ Namespace FarPoint.Win.Spread
             Return rng
         End Function
 
+        ''' <summary>
+        ''' Spans are taken in reading order; a span whose own cell lies inside an earlier one is
+        ''' ignored, and a later span never takes cells an earlier one covers.
+        ''' </summary>
         Private Sub BuildSpans()
             _spans = New Dictionary(Of Long, Model.CellRange)
-            For r = 0 To _rows.Count - 1
-                For Each kv In _rows(r).Cells
+            For r = 0 To _rowList.Count - 1
+                For Each kv In _rowList(r).Cells.OrderBy(Function(x) x.Key)
                     Dim d = kv.Value
                     If d.RowSpan <= 1 AndAlso d.ColumnSpan <= 1 Then Continue For
                     Dim c = kv.Key
-                    Dim rs = Math.Min(d.RowSpan, _rows.Count - r)
-                    Dim cs = Math.Min(d.ColumnSpan, _cols.Count - c)
+                    If _spans.ContainsKey(r * 65536L + c) Then Continue For
+                    Dim rs = Math.Min(d.RowSpan, _rowList.Count - r)
+                    Dim cs = Math.Min(d.ColumnSpan, _colList.Count - c)
                     If rs < 1 OrElse cs < 1 OrElse (rs = 1 AndAlso cs = 1) Then Continue For
                     Dim rng As New Model.CellRange(r, c, rs, cs)
                     For rr = r To r + rs - 1
@@ -1033,13 +1040,13 @@ Namespace FarPoint.Win.Spread
             Next
         End Sub
 
-        Public ReadOnly Property Count As Integer
+        Friend ReadOnly Property Count As Integer
             Get
                 Return _list.Count
             End Get
         End Property
 
-        Default Public ReadOnly Property Item(index As Integer) As SheetView
+        Default Friend ReadOnly Property Item(index As Integer) As SheetView
             Get
                 Return _list(index)
             End Get
