@@ -79,10 +79,11 @@ Public Class ComExcel
         CType(objBk, Microsoft.Office.Interop.Excel._Workbook).Close()
         appWk.Quit()
         ' Each COM object was kept in its own variable so that all three can be released,
-        ' workbook first. Without this the Excel process can stay running after Quit.
-        Runtime.InteropServices.Marshal.ReleaseComObject(objBk)
-        Runtime.InteropServices.Marshal.ReleaseComObject(appWks)
-        Runtime.InteropServices.Marshal.ReleaseComObject(appWk)
+        ' workbook first. Without this the Excel process can stay running after Quit. Objects
+        ' that are not COM (as under Mono) are skipped, since releasing them would throw.
+        If Runtime.InteropServices.Marshal.IsComObject(objBk) Then Runtime.InteropServices.Marshal.ReleaseComObject(objBk)
+        If Runtime.InteropServices.Marshal.IsComObject(appWks) Then Runtime.InteropServices.Marshal.ReleaseComObject(appWks)
+        If Runtime.InteropServices.Marshal.IsComObject(appWk) Then Runtime.InteropServices.Marshal.ReleaseComObject(appWk)
 
         ' The work file is deleted only after Excel has closed it, because an open workbook
         ' keeps it locked.

@@ -173,7 +173,7 @@ Public Class ComYorokuForm
 
         '不要な要素を削除
         GC.Collect()
-        GC.WaitForFullGCComplete()
+        ' No GC.WaitForFullGCComplete: unregistered it only reports NotApplicable, and Mono throws NotImplementedException.
         GC.Collect()
     End Sub
 

@@ -19,7 +19,7 @@ Public Class ComYorokuPicture
     Protected _ImageName As String
     Protected _ImageFile As String
     Private _MinimumLocation As Point
-    Private _ShowImage As Boolean
+    Private _ShowImage As Boolean = True
     Private _Tiling As Boolean
 
     <ComponentModel.DefaultValue("")>
@@ -698,7 +698,7 @@ Public Class ComYorokuPictureEx
     Private _FrameSize As Integer
     Private _ImageName As String
     Private _MinimumLocation As Point
-    Private _ShowImage As Boolean
+    Private _ShowImage As Boolean = True
 
     <ComponentModel.DefaultValue("")>
     Public Property FrameImage() As String
