@@ -6,7 +6,7 @@ export MONO_IOMAP=all
 dotnet build Yoroku.sln -nologo -v q 2>&1 | grep -E " error |Build succeeded|Warn.*Error" | sort -u
 [ "${PIPESTATUS[0]}" -eq 0 ] || { echo "0 passed, 1 failed"; exit 1; }
 log=$(mktemp)
-xvfb-run -a dotnet test tests/YorokuTests/YorokuTests.vbproj --no-build -nologo 2>&1 | tee "$log"
+timeout 2400 xvfb-run -a dotnet test tests/YorokuTests/YorokuTests.vbproj --no-build -nologo 2>&1 | tee "$log"
 rc=${PIPESTATUS[0]}
 passed=$(grep -oE "Passed: +[0-9]+" "$log" | tail -1 | grep -oE "[0-9]+" || echo 0)
 failed=$(grep -oE "Failed: +[0-9]+" "$log" | tail -1 | grep -oE "[0-9]+" || echo 0)

@@ -210,4 +210,25 @@ Public Class ComForm
 
 #End Region
 
+#Region "スケーリング"
+
+    Private Shared ReadOnly _OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing    'Monoで実行中
+
+    ''' <summary>
+    ''' The designers lay the forms out for a 6x12 font. Mono measures its font larger and, at each
+    ''' designer layer, scales again the controls the layers below made, so there the forms keep
+    ''' their designed size, as on the Windows they were laid out on.
+    ''' </summary>
+    Protected Overrides Sub ScaleControl(ByVal factor As SizeF, ByVal specified As BoundsSpecified)
+        If Not _OnMono Then MyBase.ScaleControl(factor, specified)
+    End Sub
+
+    Protected Overrides ReadOnly Property ScaleChildren() As Boolean
+        Get
+            Return Not _OnMono AndAlso MyBase.ScaleChildren
+        End Get
+    End Property
+
+#End Region
+
 End Class

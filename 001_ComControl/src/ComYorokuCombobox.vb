@@ -851,6 +851,7 @@ Public Class ComYorokuCombobox
             'コンボボックス内に該当する項目が存在しないとき
             If Found = False Then
                 SelectedIndex = -1
+                _OriginalValue = Nothing
             End If
         End If
     End Sub
@@ -1001,6 +1002,7 @@ Public Class ComYorokuCombobox
     End Sub
 
     Private Sub TextBox_Validating(ByVal sender As Object, ByVal e As CancelEventArgs)
+        Dim blnTyped As Boolean = _TextBox.Modified     'clamping below may clear the flag
         If Me.NumValue Then
             ' An empty box cancels validation, so focus stays in the box until a number is
             ' entered.
@@ -1017,8 +1019,10 @@ Public Class ComYorokuCombobox
                 _TextBox.Text = CStr(_MaxValue)
             End If
         End If
-        ' This event is raised on every successful validation, in text mode as well, even when no
-        ' list item changed.
+        ' The event is raised only when text was typed into the box since it was last passed on.
+        ' Mono validates every control when a form closes, the hidden box of a list-mode combo too.
+        If Not blnTyped Then Exit Sub
+        _TextBox.Modified = False
         RaiseEvent SelectedIndexChanged(Me, EventArgs.Empty)
     End Sub
 #End Region

@@ -20,6 +20,7 @@ Public Class ComYorokuDropDown
     Private _StatusD As Integer = 0                     '下送り状態
     Private _VisibleU As Boolean = False                '上送りの表示
     Private _VisibleD As Boolean = False                '下送りの表示
+    Private Shared ReadOnly _OnMono As Boolean = Type.GetType("Mono.Runtime") IsNot Nothing    'Monoで実行中
 
     '◆イベント宣言
     Public Event ItemSelected(sender As Object, blnEnter As Boolean)
@@ -99,6 +100,16 @@ Public Class ComYorokuDropDown
 
     '◆メソッド
     ''' <summary>
+    ''' Mono's drop-down layout sizes the strip to its items even with AutoSize off (here one row
+    ''' for the placeholder item), so the size SetSize gave is put back.
+    ''' </summary>
+    Protected Overrides Sub OnLayout(e As LayoutEventArgs)
+        Dim vSize As Size = Me.Size
+        MyBase.OnLayout(e)
+        If Not Me.AutoSize Then Me.Size = vSize
+    End Sub
+
+    ''' <summary>
     ''' アイテム表示
     ''' </summary>
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
@@ -162,6 +173,18 @@ Public Class ComYorokuDropDown
     End Sub
 
     ''' <summary>
+    ''' Mono hands a shown drop-down's keys only to ProcessDialogKey and drops their key-up, so there
+    ''' the keys OnKeyUp acts on are passed to it from here.
+    ''' </summary>
+    Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
+        If _OnMono AndAlso Me.Visible AndAlso (keyData = Keys.Up OrElse keyData = Keys.Down OrElse keyData = Keys.Enter) Then
+            OnKeyUp(New KeyEventArgs(keyData))
+            Return True
+        End If
+        Return MyBase.ProcessDialogKey(keyData)
+    End Function
+
+    ''' <summary>
     ''' ドロップダウンアイテム表示処理
     ''' </summary>
     Public Sub ShowDropDown(Point As Point)
@@ -184,8 +207,9 @@ Public Class ComYorokuDropDown
 
         '表示
         Me.Show(Point)
-        ' Gives the popup the focus so that the arrow and Enter keys reach OnKeyUp.
-        Me.Focus()
+        ' Gives the popup the focus so that the arrow and Enter keys reach OnKeyUp. Mono hands them
+        ' to ProcessDialogKey unfocused, and there the shut popup would keep the focus and the keys.
+        If Not _OnMono Then Me.Focus()
     End Sub
 
     ''' <summary>
@@ -511,6 +535,9 @@ Public Class ComYorokuDropDown
             RaiseEvent ItemSelected(Me, True)
         End If
         MyBase.OnClosed(e)
+        ' Mono leaves the keyboard with a drop-down shut by Close(), so every key went on reaching it;
+        ' its own Escape handling lets the keyboard go.
+        If _OnMono Then MyBase.ProcessDialogKey(Keys.Escape)
     End Sub
 End Class
 

@@ -28,6 +28,10 @@ Public Class ComYorokuFormJ
         新年度のクラス編成
         ''' <summary>未定義</summary>
         未定義
+        ''' <summary>児童情報の一覧画面(F_JidoInfo)が使う名前。児童情報と同じ画面種別</summary>
+        Main = 児童情報
+        ''' <summary>指導要録の各項目の一覧画面(F_ListBase)が使う名前。指導要録と同じ画面種別</summary>
+        帳票出力 = 指導要録
     End Enum
 
 #End Region

@@ -20,9 +20,9 @@ Partial Public Class clsUtil
         Return value.ToString
     End Function
 
-    ''' <summary>0 は空文字、それ以外は数値の文字列を返す</summary>
+    ''' <summary>未入力(0 以下、-1 など)は空文字、それ以外は数値の文字列を返す</summary>
     Public Shared Function gfncEmptyCnvInt(ByVal value As Object) As String
-        If gfncNullDefInt(value) = 0 Then Return String.Empty
+        If gfncNullDefInt(value) <= 0 Then Return String.Empty
         Return gfncNullDefInt(value).ToString
     End Function
 

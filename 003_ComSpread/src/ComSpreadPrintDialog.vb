@@ -598,15 +598,17 @@ Public Class ComSpreadPrintDialog
         prePop.FormBorderStyle = FormBorderStyle.FixedSingle
         prePop.WindowState = FormWindowState.Maximized
         prePop.ShowIcon = False
-        ' Relies on the toolbar being the second control of PrintPreviewDialog and on its item
-        ' order. Indices 3 to 7 hide the print, page setup and zoom items, so a different layout
-        ' hides the wrong items or fails the cast.
-        Dim stp As ToolStrip = DirectCast(prePop.Controls(1), ToolStrip)
-        stp.Items(3).Visible = False ' 印刷ボタン
-        stp.Items(4).Visible = False ' 印刷直接ボタン
-        stp.Items(5).Visible = False ' セパレータ
-        stp.Items(6).Visible = False ' ページ設定ボタン
-        stp.Items(7).Visible = False ' 拡大率コンボボックス
+        ' The toolbar is found among the dialog's controls. Items 3 to 7 of a ToolStrip toolbar
+        ' are the print, page setup and zoom items; Mono's dialog has no ToolStrip and keeps its
+        ' own toolbar as it is.
+        Dim stp As ToolStrip = prePop.Controls.OfType(Of ToolStrip)().FirstOrDefault()
+        If stp IsNot Nothing Then
+            stp.Items(3).Visible = False ' 印刷ボタン
+            stp.Items(4).Visible = False ' 印刷直接ボタン
+            stp.Items(5).Visible = False ' セパレータ
+            stp.Items(6).Visible = False ' ページ設定ボタン
+            stp.Items(7).Visible = False ' 拡大率コンボボックス
+        End If
         _FpSpread.SetPrintPreview(prePop)
 
         ' 印刷の印刷情報設定

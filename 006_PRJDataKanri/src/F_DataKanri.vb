@@ -30,7 +30,7 @@ Public Class F_DataKanri
     Protected Overrides Sub OnShown(e As EventArgs)
         Dim index As Integer = 0
         Dim list As Integer = 0
-        For Each item In New Integer() {1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 20, 30}
+        For Each item As Integer In New Integer() {1, 2, 3, 4, 5, 6, 7, 8, 9, 10, 20, 30}
             cmbBackup.Items.Add(New ComYorokuIntegerItem(item, "", "個"))
             ' The stored Yobi1 count picks the matching item. If no item matches, index stays 0
             ' and 1個 is shown.
@@ -104,112 +104,122 @@ Public Class F_DataKanri
                 Return
             End If
 
-            Dim jidoList As PRJ_DBAccess.LIST_D_JIDO = New PRJ_DBAccess.LIST_D_JIDO()
-
-            Dim DB As ComLib.DB.clsDB = New ComLib.DB.clsDB()
-            DB.Connect()
-            Try
-                ' The database connection stays open only while pupils and siblings are read.
-                ' Siblings are looked up only for pupils with a telephone number.
-                jidoList.LoadData(DB, ComShare.GL.clsGlobal.G_M_SYSTEM.Nendo, -1, vbTab, False)
-
-                For Each jido As PRJ_DBAccess.D_JIDO In jidoList
-                    If String.IsNullOrEmpty(jido.Tel) = False Then
-                        PRJ_DBAccess.LIST_D_JIDO.FindBrother(DB, jido, ComShare.GL.clsGlobal.G_M_SYSTEM.Nendo)
-                    End If
-                Next
-            Catch ex As Exception
-                Throw
-            Finally
-                DB.DisConnect(True)
-            End Try
-
-
-            Dim m_kanri As PRJ_DBAccess.M_KANRI = ComShare.GL.clsGlobal.G_M_KANRI.FindData(ComShare.GL.clsGlobal.G_M_SYSTEM.Nendo)
-
-            If m_kanri.Tensyutsu = 1 Then
-                '転出設定を行っている場合
-                jidoList.RemoveTensyutuJido(Nothing)
+            If ExportJido(sfd.FileName) = False Then
+                Return
             End If
-
-            If m_kanri.Sotsugyo = 1 Then
-                jidoList.RemoveSotugyoJido(ComShare.GL.clsGlobal.G_M_SYSTEM.Nendo, Nothing)
-            End If
-
-            '出席番号　重複チェック
-            Dim errLIST = jidoList.CheckSyusekiNo()
-
-            If errLIST.Count > 0 Then
-                Using frmErr = New PRJ_DataKanri.F_ErrorList()
-                    frmErr.L_JIDO = errLIST
-
-                    ' Cancel abandons the export before anything is written.
-                    If frmErr.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel Then
-                        Return
-                    End If
-                End Using
-            End If
-
-            ' This loop runs backwards because RemoveAt shifts the later items. It drops pupils
-            ' with no Kumi, and pupils with a duplicate attendance number even when the user chose
-            ' to continue.
-            For i As Integer = jidoList.Count - 1 To 0 Step -1
-
-                If String.IsNullOrEmpty(jidoList(i).Kumi) = True OrElse errLIST.Contains(jidoList(i)) = True Then
-                    jidoList.RemoveAt(i)
-                End If
-            Next
-
-            For Each chk As PRJ_DBAccess.D_JIDO In jidoList
-                ' A postal number made only of spaces and a hyphen is written out as blank.
-                If chk.PostNumber = "   -" Then
-                    chk.PostNumber = String.Empty
-                End If
-            Next
-
-            ' These calls set the CSV headers in the order ひまわり先生 reads them. Entries with
-            ' String.Empty have no source property.
-            Dim csv As New CsvSupporter
-            csv.SetHeader("今年度", "Nendo")
-            csv.SetHeader("年", "Gakunen")
-            csv.SetHeader("組", "Kumi")
-            csv.SetHeader("出席番号", "Syuseki")
-            csv.SetHeader("名前", "Name")
-            csv.SetHeader("ふりがな", "FName")
-            csv.SetHeader("性別", "Sex")
-            csv.SetHeader("生年月日　年", "SeiNen")
-            csv.SetHeader("生年月日　月", "SeiTuki")
-            csv.SetHeader("生年月日　日", "SeiHi")
-            csv.SetHeader("転出日　年", "TensyutuNen")
-            csv.SetHeader("転出日　月", "TensyutuTuki")
-            csv.SetHeader("転出日　日", "TensyutuHi")
-            csv.SetHeader("保護者", "Hogosya")
-            csv.SetHeader("関係", String.Empty)
-            csv.SetHeader("郵便番号", "PostNumber")
-            csv.SetHeader("住所", "Address1")
-            csv.SetHeader("電話番号", "Tel")
-            csv.SetHeader("ファックス番号", String.Empty)
-            csv.SetHeader("緊急連絡先", "TelKin1")
-            csv.SetHeader("緊急連絡先2", "TelKin2")
-            csv.SetHeader("連絡先名", "Renraku1")
-            csv.SetHeader("家族1", "Brother1")
-            csv.SetHeader("関係1", String.Empty)
-            csv.SetHeader("家族2", "Brother2")
-            csv.SetHeader("関係2", String.Empty)
-            csv.SetHeader("家族3", "Brother3")
-            csv.SetHeader("関係3", String.Empty)
-            csv.SetHeader("家族4", "Brother4")
-            csv.SetHeader("関係4", String.Empty)
-            csv.SetHeader("家族5", "Brother5")
-            csv.SetHeader("関係5", String.Empty)
-            csv.SetHeader("家族メモ", "Memo")
-            csv.SetHeader("児童ID", "Id")
-            csv.Output(sfd.FileName, jidoList)
         End Using
 
         ' A cancelled save dialog or a cancelled error list returns before this message is shown.
         ComYorokuMessageA.ShowMessage(Me, "完了", "{0}しました。", "データの書き出しが終了")
     End Sub
+
+    ''' <summary>
+    ''' 児童データを書き出す。エラー一覧で取り消したときは False（何も書かない）
+    ''' </summary>
+    Public Function ExportJido(ByVal strFileName As String) As Boolean
+        Dim jidoList As PRJ_DBAccess.LIST_D_JIDO = New PRJ_DBAccess.LIST_D_JIDO()
+
+        Dim DB As ComLib.DB.clsDB = New ComLib.DB.clsDB()
+        DB.Connect()
+        Try
+            ' The database connection stays open only while pupils and siblings are read.
+            ' Siblings are looked up only for pupils with a telephone number.
+            jidoList.LoadData(DB, ComShare.GL.clsGlobal.G_M_SYSTEM.Nendo, -1, vbTab, False)
+
+            For Each jido As PRJ_DBAccess.D_JIDO In jidoList
+                If String.IsNullOrEmpty(jido.Tel) = False Then
+                    PRJ_DBAccess.LIST_D_JIDO.FindBrother(DB, jido, ComShare.GL.clsGlobal.G_M_SYSTEM.Nendo)
+                End If
+            Next
+        Catch ex As Exception
+            Throw
+        Finally
+            DB.DisConnect(True)
+        End Try
+
+
+        Dim m_kanri As PRJ_DBAccess.M_KANRI = ComShare.GL.clsGlobal.G_M_KANRI.FindData(ComShare.GL.clsGlobal.G_M_SYSTEM.Nendo)
+
+        If m_kanri.Tensyutsu = 1 Then
+            '転出設定を行っている場合
+            jidoList.RemoveTensyutuJido(Nothing)
+        End If
+
+        If m_kanri.Sotsugyo = 1 Then
+            jidoList.RemoveSotugyoJido(ComShare.GL.clsGlobal.G_M_SYSTEM.Nendo, Nothing)
+        End If
+
+        '出席番号　重複チェック
+        Dim errLIST = jidoList.CheckSyusekiNo()
+
+        If errLIST.Count > 0 Then
+            Using frmErr = New PRJ_DataKanri.F_ErrorList()
+                frmErr.L_JIDO = errLIST
+
+                ' Cancel abandons the export before anything is written.
+                If frmErr.ShowDialog(Me) = System.Windows.Forms.DialogResult.Cancel Then
+                    Return False
+                End If
+            End Using
+        End If
+
+        ' This loop runs backwards because RemoveAt shifts the later items. It drops pupils
+        ' with no Kumi, and pupils with a duplicate attendance number even when the user chose
+        ' to continue.
+        For i As Integer = jidoList.Count - 1 To 0 Step -1
+
+            If String.IsNullOrEmpty(jidoList(i).Kumi) = True OrElse errLIST.Contains(jidoList(i)) = True Then
+                jidoList.RemoveAt(i)
+            End If
+        Next
+
+        For Each chk As PRJ_DBAccess.D_JIDO In jidoList
+            ' A postal number made only of spaces and a hyphen is written out as blank.
+            If chk.PostNumber = "   -" Then
+                chk.PostNumber = String.Empty
+            End If
+        Next
+
+        ' These calls set the CSV headers in the order ひまわり先生 reads them. Entries with
+        ' String.Empty have no source property.
+        Dim csv As New CsvSupporter
+        csv.SetHeader("今年度", "Nendo")
+        csv.SetHeader("年", "Gakunen")
+        csv.SetHeader("組", "Kumi")
+        csv.SetHeader("出席番号", "Syuseki")
+        csv.SetHeader("名前", "Name")
+        csv.SetHeader("ふりがな", "FName")
+        csv.SetHeader("性別", "Sex")
+        csv.SetHeader("生年月日　年", "SeiNen")
+        csv.SetHeader("生年月日　月", "SeiTuki")
+        csv.SetHeader("生年月日　日", "SeiHi")
+        csv.SetHeader("転出日　年", "TensyutuNen")
+        csv.SetHeader("転出日　月", "TensyutuTuki")
+        csv.SetHeader("転出日　日", "TensyutuHi")
+        csv.SetHeader("保護者", "Hogosya")
+        csv.SetHeader("関係", String.Empty)
+        csv.SetHeader("郵便番号", "PostNumber")
+        csv.SetHeader("住所", "Address1")
+        csv.SetHeader("電話番号", "Tel")
+        csv.SetHeader("ファックス番号", String.Empty)
+        csv.SetHeader("緊急連絡先", "TelKin1")
+        csv.SetHeader("緊急連絡先2", "TelKin2")
+        csv.SetHeader("連絡先名", "Renraku1")
+        csv.SetHeader("家族1", "Brother1")
+        csv.SetHeader("関係1", String.Empty)
+        csv.SetHeader("家族2", "Brother2")
+        csv.SetHeader("関係2", String.Empty)
+        csv.SetHeader("家族3", "Brother3")
+        csv.SetHeader("関係3", String.Empty)
+        csv.SetHeader("家族4", "Brother4")
+        csv.SetHeader("関係4", String.Empty)
+        csv.SetHeader("家族5", "Brother5")
+        csv.SetHeader("関係5", String.Empty)
+        csv.SetHeader("家族メモ", "Memo")
+        csv.SetHeader("児童ID", "Id")
+        csv.Output(strFileName, jidoList)
+        Return True
+    End Function
 
     '児童データ読み込み（ひまわり）
     Private Sub btnHimawari_Click(sender As Object, e As EventArgs) Handles btnHimawari.Click
@@ -274,6 +284,13 @@ Public Class F_DataKanri
             Return
         End If
 
+        ManualBackup(path)
+    End Sub
+
+    ''' <summary>
+    ''' 指定したフォルダに手動バックアップ（日付Data.db）を作る
+    ''' </summary>
+    Public Sub ManualBackup(ByVal path As String)
         Try
             ' The file name is the date plus Data.db, for example 21 Sep 2016 gives
             ' 20160921Data.db. A second manual backup on the same day targets the same file, so

@@ -355,7 +355,8 @@ Partial Public Class F_JidoInfo
             Dim xls As New ComControl.ComExcel
 
             With xls
-                .OpenBook(savePath, "")
+                ' ExcelMakeDialog が保存先に写した雛形を開く
+                .OpenBook(savePath, savePath)
 
                 '見出し出力
                 Dim sz As Size = sprList.CopyToExcel(xls, 4, 1)

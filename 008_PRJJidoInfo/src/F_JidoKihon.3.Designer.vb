@@ -104,7 +104,7 @@ Partial Class F_JidoKihon
         Me.numSyuseki5.Size = New System.Drawing.Size(70, 32)
         Me.numSyuseki5.TabIndex = 11
         Me.numSyuseki5.TextValue = ""
-        Me.numSyuseki5.色タイプ = ComControl.ComYorokuEdit.Color.White
+        Me.numSyuseki5.色タイプ = 1
         '
         'cmbKumi5
         '
@@ -123,7 +123,7 @@ Partial Class F_JidoKihon
         Me.cmbKumi5.Size = New System.Drawing.Size(100, 32)
         Me.cmbKumi5.TabIndex = 10
         Me.cmbKumi5.TextValue = ""
-        Me.cmbKumi5.色タイプ = ComControl.ComYorokuCombobox.Color.White
+        Me.cmbKumi5.色タイプ = 1
         '
         'lblNendo1
         '
@@ -165,7 +165,7 @@ Partial Class F_JidoKihon
         Me.cmbKumi6.Size = New System.Drawing.Size(100, 32)
         Me.cmbKumi6.TabIndex = 12
         Me.cmbKumi6.TextValue = ""
-        Me.cmbKumi6.色タイプ = ComControl.ComYorokuCombobox.Color.White
+        Me.cmbKumi6.色タイプ = 1
         '
         'ComYorokuPicture13
         '
@@ -196,7 +196,7 @@ Partial Class F_JidoKihon
         Me.edtToNen.Size = New System.Drawing.Size(90, 32)
         Me.edtToNen.TabIndex = 2
         Me.edtToNen.TextValue = ""
-        Me.edtToNen.色タイプ = ComControl.ComYorokuEdit.Color.White
+        Me.edtToNen.色タイプ = 1
         '
         'edtFromNen
         '
@@ -216,7 +216,7 @@ Partial Class F_JidoKihon
         Me.edtFromNen.Size = New System.Drawing.Size(90, 32)
         Me.edtFromNen.TabIndex = 0
         Me.edtFromNen.TextValue = ""
-        Me.edtFromNen.色タイプ = ComControl.ComYorokuEdit.Color.White
+        Me.edtFromNen.色タイプ = 1
         '
         'Label60
         '
@@ -285,7 +285,7 @@ Partial Class F_JidoKihon
         Me.edtToTuki.Size = New System.Drawing.Size(60, 32)
         Me.edtToTuki.TabIndex = 3
         Me.edtToTuki.TextValue = ""
-        Me.edtToTuki.色タイプ = ComControl.ComYorokuEdit.Color.White
+        Me.edtToTuki.色タイプ = 1
         '
         'Label59
         '
@@ -318,7 +318,7 @@ Partial Class F_JidoKihon
         Me.edtFromTuki.Size = New System.Drawing.Size(60, 32)
         Me.edtFromTuki.TabIndex = 1
         Me.edtFromTuki.TextValue = ""
-        Me.edtFromTuki.色タイプ = ComControl.ComYorokuEdit.Color.White
+        Me.edtFromTuki.色タイプ = 1
         '
         'Label58
         '
@@ -373,7 +373,7 @@ Partial Class F_JidoKihon
         Me.edtHennyuRiyu.Size = New System.Drawing.Size(485, 189)
         Me.edtHennyuRiyu.TabIndex = 39
         Me.edtHennyuRiyu.TextValue = ""
-        Me.edtHennyuRiyu.色タイプ = ComControl.ComYorokuEdit.Color.Trans
+        Me.edtHennyuRiyu.色タイプ = 0
         '
         'ComYorokuPicture12
         '
@@ -474,7 +474,7 @@ Partial Class F_JidoKihon
         Me.numNyugakuNen.Size = New System.Drawing.Size(90, 32)
         Me.numNyugakuNen.TabIndex = 15
         Me.numNyugakuNen.TextValue = ""
-        Me.numNyugakuNen.色タイプ = ComControl.ComYorokuEdit.Color.White
+        Me.numNyugakuNen.色タイプ = 1
         '
         'Label39
         '
@@ -507,7 +507,7 @@ Partial Class F_JidoKihon
         Me.numNyugakuHi.Size = New System.Drawing.Size(60, 32)
         Me.numNyugakuHi.TabIndex = 17
         Me.numNyugakuHi.TextValue = ""
-        Me.numNyugakuHi.色タイプ = ComControl.ComYorokuEdit.Color.White
+        Me.numNyugakuHi.色タイプ = 1
         '
         'Label40
         '
@@ -540,7 +540,7 @@ Partial Class F_JidoKihon
         Me.numNyugakuTuki.Size = New System.Drawing.Size(60, 32)
         Me.numNyugakuTuki.TabIndex = 16
         Me.numNyugakuTuki.TextValue = ""
-        Me.numNyugakuTuki.色タイプ = ComControl.ComYorokuEdit.Color.White
+        Me.numNyugakuTuki.色タイプ = 1
         '
         'Label45
         '
@@ -571,7 +571,7 @@ Partial Class F_JidoKihon
         Me.cmbNyugakuGakunen.Size = New System.Drawing.Size(95, 32)
         Me.cmbNyugakuGakunen.TabIndex = 19
         Me.cmbNyugakuGakunen.TextValue = ""
-        Me.cmbNyugakuGakunen.色タイプ = ComControl.ComYorokuCombobox.Color.White
+        Me.cmbNyugakuGakunen.色タイプ = 1
         '
         'edtTennyuRiyu
         '
@@ -589,7 +589,7 @@ Partial Class F_JidoKihon
         Me.edtTennyuRiyu.Size = New System.Drawing.Size(485, 173)
         Me.edtTennyuRiyu.TabIndex = 39
         Me.edtTennyuRiyu.TextValue = ""
-        Me.edtTennyuRiyu.色タイプ = ComControl.ComYorokuEdit.Color.Trans
+        Me.edtTennyuRiyu.色タイプ = 0
         '
         'Label47
         '
@@ -685,7 +685,7 @@ Partial Class F_JidoKihon
         Me.cmbSingaku.Size = New System.Drawing.Size(398, 32)
         Me.cmbSingaku.TabIndex = 0
         Me.cmbSingaku.TextValue = ""
-        Me.cmbSingaku.色タイプ = ComControl.ComYorokuCombobox.Color.Trans
+        Me.cmbSingaku.色タイプ = 0
         '
         'edtSingakuAddress
         '
@@ -705,7 +705,7 @@ Partial Class F_JidoKihon
         Me.edtSingakuAddress.Size = New System.Drawing.Size(398, 64)
         Me.edtSingakuAddress.TabIndex = 1
         Me.edtSingakuAddress.TextValue = ""
-        Me.edtSingakuAddress.色タイプ = ComControl.ComYorokuEdit.Color.White
+        Me.edtSingakuAddress.色タイプ = 1
         '
         'edtSotuNen
         '
@@ -725,7 +725,7 @@ Partial Class F_JidoKihon
         Me.edtSotuNen.Size = New System.Drawing.Size(90, 32)
         Me.edtSotuNen.TabIndex = 15
         Me.edtSotuNen.TextValue = ""
-        Me.edtSotuNen.色タイプ = ComControl.ComYorokuEdit.Color.White
+        Me.edtSotuNen.色タイプ = 1
         '
         'ComYorokuPicture16
         '
@@ -835,7 +835,7 @@ Partial Class F_JidoKihon
         Me.edtSotuTuki.Size = New System.Drawing.Size(60, 32)
         Me.edtSotuTuki.TabIndex = 16
         Me.edtSotuTuki.TextValue = ""
-        Me.edtSotuTuki.色タイプ = ComControl.ComYorokuEdit.Color.White
+        Me.edtSotuTuki.色タイプ = 1
         '
         'Label85
         '

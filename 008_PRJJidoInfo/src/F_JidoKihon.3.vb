@@ -120,7 +120,7 @@ Partial Public Class F_JidoKihon
             Dim L_D_KYOUDAI As LIST_D_KYOUDAI = New LIST_D_KYOUDAI
             DB.Connect()
             Try
-                str = L_D_KYOUDAI.GetKyoudai(DB, Me.P_D_JIDO.Tel, Me.P_D_JIDO.Id, Me.P_D_JIDO.Nendo, LIST_D_KYOUDAI.Enum表示区分.学年, "")
+                str = L_D_KYOUDAI.GetKyoudai(DB, Me.P_D_JIDO.Tel, Me.P_D_JIDO.Id, Me.P_D_JIDO.Nendo, LIST_D_KYOUDAI.Enum表示区分.基本情報, "")
             Catch ex As Exception
                 Throw
             Finally
@@ -508,7 +508,7 @@ Partial Public Class F_JidoKihon
             Dim L_D_KYOUDAI As LIST_D_KYOUDAI = New LIST_D_KYOUDAI
             DB.Connect()
             Try
-                str = L_D_KYOUDAI.GetKyoudai(DB, Me.P_D_JIDO.Tel, Me.P_D_JIDO.Id, Me.P_D_JIDO.Nendo, LIST_D_KYOUDAI.Enum表示区分.学年, "")
+                str = L_D_KYOUDAI.GetKyoudai(DB, Me.P_D_JIDO.Tel, Me.P_D_JIDO.Id, Me.P_D_JIDO.Nendo, LIST_D_KYOUDAI.Enum表示区分.基本情報, "")
             Catch ex As Exception
                 Throw
             Finally
@@ -609,7 +609,7 @@ Partial Public Class F_JidoKihon
                 ' The same clsDB object is connected again after its earlier disconnect.
                 DB.Connect()
                 Try
-                    str = L_D_KYOUDAI.GetKyoudai(DB, Me.P_D_JIDO.Tel, Me.P_D_JIDO.Id, Me.P_D_JIDO.Nendo, LIST_D_KYOUDAI.Enum表示区分.学年, "")
+                    str = L_D_KYOUDAI.GetKyoudai(DB, Me.P_D_JIDO.Tel, Me.P_D_JIDO.Id, Me.P_D_JIDO.Nendo, LIST_D_KYOUDAI.Enum表示区分.基本情報, "")
                 Catch ex As Exception
                     Throw
                 Finally

@@ -18,7 +18,7 @@ Partial Class F_JidoKihon
         Me.edtSotuHi.Size = New System.Drawing.Size(60, 32)
         Me.edtSotuHi.TabIndex = 17
         Me.edtSotuHi.TextValue = ""
-        Me.edtSotuHi.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtSotuHi.色タイプ = 2
         '
         'Label87
         '
@@ -135,7 +135,7 @@ Partial Class F_JidoKihon
         Me.edtTennyuAddress.Size = New System.Drawing.Size(398, 64)
         Me.edtTennyuAddress.TabIndex = 1
         Me.edtTennyuAddress.TextValue = ""
-        Me.edtTennyuAddress.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtTennyuAddress.色タイプ = 2
         '
         'edtTennyuGako
         '
@@ -153,7 +153,7 @@ Partial Class F_JidoKihon
         Me.edtTennyuGako.Size = New System.Drawing.Size(398, 32)
         Me.edtTennyuGako.TabIndex = 0
         Me.edtTennyuGako.TextValue = ""
-        Me.edtTennyuGako.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtTennyuGako.色タイプ = 2
         '
         'ComYorokuPicture14
         '
@@ -228,7 +228,7 @@ Partial Class F_JidoKihon
         Me.cmbTennyuGakunen.Size = New System.Drawing.Size(54, 32)
         Me.cmbTennyuGakunen.TabIndex = 5
         Me.cmbTennyuGakunen.TextValue = ""
-        Me.cmbTennyuGakunen.色タイプ = ComControl.ComYorokuCombobox.色タイプ定数.サブ
+        Me.cmbTennyuGakunen.色タイプ = 2
         '
         'edtTensyutuAddress
         '
@@ -247,7 +247,7 @@ Partial Class F_JidoKihon
         Me.edtTensyutuAddress.Size = New System.Drawing.Size(374, 64)
         Me.edtTensyutuAddress.TabIndex = 2
         Me.edtTensyutuAddress.TextValue = ""
-        Me.edtTensyutuAddress.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtTensyutuAddress.色タイプ = 2
         '
         'Label2
         '
@@ -313,7 +313,7 @@ Partial Class F_JidoKihon
         Me.edtTennyuNen.Size = New System.Drawing.Size(90, 32)
         Me.edtTennyuNen.TabIndex = 1
         Me.edtTennyuNen.TextValue = ""
-        Me.edtTennyuNen.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtTennyuNen.色タイプ = 2
         '
         'edtTennyuTuki
         '
@@ -334,7 +334,7 @@ Partial Class F_JidoKihon
         Me.edtTennyuTuki.Size = New System.Drawing.Size(60, 32)
         Me.edtTennyuTuki.TabIndex = 2
         Me.edtTennyuTuki.TextValue = ""
-        Me.edtTennyuTuki.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtTennyuTuki.色タイプ = 2
         '
         'Label73
         '
@@ -391,7 +391,7 @@ Partial Class F_JidoKihon
         Me.edtTennyuHi.Size = New System.Drawing.Size(60, 32)
         Me.edtTennyuHi.TabIndex = 3
         Me.edtTennyuHi.TextValue = ""
-        Me.edtTennyuHi.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtTennyuHi.色タイプ = 2
         '
         'Label76
         '
@@ -468,7 +468,7 @@ Partial Class F_JidoKihon
         Me.edtTensyutuRiyu.Size = New System.Drawing.Size(485, 173)
         Me.edtTensyutuRiyu.TabIndex = 39
         Me.edtTensyutuRiyu.TextValue = ""
-        Me.edtTensyutuRiyu.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.なし
+        Me.edtTensyutuRiyu.色タイプ = 0
         '
         'ComYorokuPicture19
         '
@@ -528,7 +528,7 @@ Partial Class F_JidoKihon
         Me.cmbTensyutuGakunen.Size = New System.Drawing.Size(54, 32)
         Me.cmbTensyutuGakunen.TabIndex = 1
         Me.cmbTensyutuGakunen.TextValue = ""
-        Me.cmbTensyutuGakunen.色タイプ = ComControl.ComYorokuCombobox.色タイプ定数.サブ
+        Me.cmbTensyutuGakunen.色タイプ = 2
         '
         'edtTensyutuGako
         '
@@ -546,7 +546,7 @@ Partial Class F_JidoKihon
         Me.edtTensyutuGako.Size = New System.Drawing.Size(375, 32)
         Me.edtTensyutuGako.TabIndex = 0
         Me.edtTensyutuGako.TextValue = ""
-        Me.edtTensyutuGako.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtTensyutuGako.色タイプ = 2
         '
         'ComYorokuPicture20
         '
@@ -674,7 +674,7 @@ Partial Class F_JidoKihon
         Me.edtUkeireNen.Size = New System.Drawing.Size(90, 32)
         Me.edtUkeireNen.TabIndex = 4
         Me.edtUkeireNen.TextValue = ""
-        Me.edtUkeireNen.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtUkeireNen.色タイプ = 2
         '
         'edtTensyutuNen
         '
@@ -694,7 +694,7 @@ Partial Class F_JidoKihon
         Me.edtTensyutuNen.Size = New System.Drawing.Size(90, 32)
         Me.edtTensyutuNen.TabIndex = 1
         Me.edtTensyutuNen.TextValue = ""
-        Me.edtTensyutuNen.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtTensyutuNen.色タイプ = 2
         '
         'edtUkeireTuki
         '
@@ -715,7 +715,7 @@ Partial Class F_JidoKihon
         Me.edtUkeireTuki.Size = New System.Drawing.Size(60, 32)
         Me.edtUkeireTuki.TabIndex = 5
         Me.edtUkeireTuki.TextValue = ""
-        Me.edtUkeireTuki.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtUkeireTuki.色タイプ = 2
         '
         'edtTensyutuTuki
         '
@@ -736,7 +736,7 @@ Partial Class F_JidoKihon
         Me.edtTensyutuTuki.Size = New System.Drawing.Size(60, 32)
         Me.edtTensyutuTuki.TabIndex = 2
         Me.edtTensyutuTuki.TextValue = ""
-        Me.edtTensyutuTuki.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtTensyutuTuki.色タイプ = 2
         '
         'Label103
         '
@@ -841,7 +841,7 @@ Partial Class F_JidoKihon
         Me.edtUkeireHi.Size = New System.Drawing.Size(60, 32)
         Me.edtUkeireHi.TabIndex = 6
         Me.edtUkeireHi.TextValue = ""
-        Me.edtUkeireHi.色タイプ = ComControl.ComYorokuEdit.色タイプ定数.サブ
+        Me.edtUkeireHi.色タイプ = 2
         '
         'Label100
         '

@@ -203,13 +203,13 @@ Partial Public Class F_JidoKihon
 
             Dim L_SELECT As New List(Of Integer)
             Select Case m_PrintHani
-                Case mdlJido.Enum印刷範囲.現在表示している児童
+                Case mdlJido.Enum印刷範囲.表示中の児童
                     L_SELECT.Add(P_JIDO.Id)
-                Case mdlJido.Enum印刷範囲.すべての児童
+                Case mdlJido.Enum印刷範囲.検索条件すべて
                     For Each D_JIDO As D_JIDO In P_L_JIDO
                         L_SELECT.Add(D_JIDO.Id)
                     Next
-                Case mdlJido.Enum印刷範囲.選択した児童
+                Case mdlJido.Enum印刷範囲.児童の選択
                     Using F_SELECT As New PRJ_SidoYoroku.F_SelectJido
                         F_SELECT.L_JIDO = P_L_JIDO
                         F_SELECT.L_SELECT = L_SELECT
@@ -247,7 +247,8 @@ Partial Public Class F_JidoKihon
                 If Not String.IsNullOrEmpty(strSheetName) Then
                     Dim E_KOBETU As New ComControl.ComExcel
                     With E_KOBETU
-                        .OpenBook(strSheetName, "")
+                        ' ExcelMakeDialog が保存先に写した雛形を開く
+                        .OpenBook(strSheetName, strSheetName)
 
                         '■データの出力
                         Dim strJido As String

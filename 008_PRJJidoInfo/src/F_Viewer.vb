@@ -51,13 +51,13 @@ Public Class F_Viewer
 
                 ' The list prints as A4 landscape, and the basic-information sheet as A4 portrait.
                 Select Case m_PrintSyurui
-                    Case Enum印刷種類.Ichiran
+                    Case Enum印刷種類.児童一覧
                         objReport = New R_Ichiran()
                         rpt = DirectCast(objReport, SectionReport)
                         rpt.PageSettings.PaperKind = Printing.PaperKind.A4
                         rpt.PageSettings.Orientation = Document.Section.PageOrientation.Landscape
 
-                    Case Enum印刷種類.KihonInfo
+                    Case Enum印刷種類.基本情報
                         objReport = New R_KihonInfo()
                         rpt = DirectCast(objReport, SectionReport)
                         rpt.PageSettings.PaperKind = Printing.PaperKind.A4

@@ -228,13 +228,13 @@ Public Module mdlJido
             clsDb.Connect()
             Try
                 ' The sibling text is built from the pupil's phone number, ID and school year, in
-                ' multi-sibling display mode.
+                ' basic-information layout (labelled entries, two per line).
                 .Item("strKyodai") = LIST_D_KYOUDAI.GetKyoudai( _
                                                                 clsDb, _
                                                                 P_JIDO.Tel, _
                                                                 P_JIDO.Id, _
                                                                 P_JIDO.Nendo, _
-                                                                LIST_D_KYOUDAI.Enum表示区分.兄弟複数表示, _
+                                                                LIST_D_KYOUDAI.Enum表示区分.基本情報, _
                                                                 "")
             Catch ex As Exception
                 Throw

@@ -17,6 +17,19 @@ Public Class F_Class
     ''' </summary>
     Private _Modified() As Boolean = New Boolean(6) {False, False, False, False, False, False, False}
 
+    ''' <summary>開いたときに表示する学年（ウイザードの学年ボタンから指定）</summary>
+    Public Property Gakunen As Integer
+        Get
+            Return _Gakunen
+        End Get
+        Set(value As Integer)
+            _Gakunen = value
+        End Set
+    End Property
+
+    ''' <summary>呼び出し元のステップ番号（ウイザードの F_Step3 から 3 または 12、メニューからは 0）</summary>
+    Public Property StepNo As Integer = 0
+
     Protected Overrides Sub OnShown(e As System.EventArgs)
         MyBase.OnShown(e)
 
@@ -33,6 +46,9 @@ Public Class F_Class
             Dim tbLast As ComYorokuButton = Me.Controls.Find("btnTab" & i.ToString(), True)(0)
             tbLast.Visible = False      '学年数の最大以降をInvisible
         Next
+
+        '指定された学年のタブを選択状態にする
+        SetTab(CType(Me.Controls.Find("btnTab" & _Gakunen.ToString(), True)(0), ComYorokuButton))
 
         '初期データ取得
         GetData()
@@ -55,7 +71,6 @@ Public Class F_Class
 
     ''' <summary>学年タブの処理</summary>
     Private Sub tabLst_Click(sender As System.Object, e As System.EventArgs) Handles btnTab1.Click, btnTab2.Click, btnTab3.Click, btnTab4.Click, btnTab5.Click, btnTab6.Click
-        Dim iGakunen As Integer
         ' If the shown grade fails validation, the tab does not change and its edits stay in the
         ' grid.
         If Not sprList.CheckData(Me) Then
@@ -70,7 +85,26 @@ Public Class F_Class
         sprList.SaveData(CType(_L_D_KUMI(_Gakunen - 1), LIST_BASE), "")
 
         '学年タブの処理
-        iGakunen = 1
+        SetTab(sender)
+
+        ' Index 1 is the "off" item, so each grade opens with nothing checked.
+        Me.cmbCheck.SelectedIndex = 1
+
+        sprList.SetData(CType(_L_D_KUMI(_Gakunen - 1), LIST_BASE))
+        GetUserKbn()
+
+        '先頭行をアクティブにする
+        If _L_D_KUMI(_Gakunen - 1).Count > 0 Then
+            sprList_Sheet1.SetActiveCell(1, 2)
+            sprList.Focus()
+        End If
+
+        btnDelete.Enabled = False
+    End Sub
+
+    ''' <summary>選択した学年のタブを表示中にし、その学年を _Gakunen に持つ</summary>
+    Private Sub SetTab(ByVal sender As Object)
+        Dim iGakunen As Integer = 1
         ' The array order must match the grade order, because iGakunen counts 1 to 6 along it.
         For Each button As ComYorokuButton In New ComYorokuButton() {btnTab1, btnTab2, btnTab3, btnTab4, btnTab5, btnTab6}
             If sender Is button Then
@@ -86,20 +120,6 @@ Public Class F_Class
             End If
             iGakunen = iGakunen + 1
         Next
-
-        ' Index 1 is the "off" item, so each grade opens with nothing checked.
-        Me.cmbCheck.SelectedIndex = 1
-
-        sprList.SetData(CType(_L_D_KUMI(_Gakunen - 1), LIST_BASE))
-        GetUserKbn()
-
-        '先頭行をアクティブにする
-        If _L_D_KUMI(_Gakunen - 1).Count > 0 Then
-            sprList_Sheet1.SetActiveCell(1, 2)
-            sprList.Focus()
-        End If
-
-        btnDelete.Enabled = False
     End Sub
 
     ''' <summary>追加ボタンの処理</summary>

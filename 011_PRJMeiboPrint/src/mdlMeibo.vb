@@ -84,13 +84,13 @@ Public Module mdlMeibo
             If i_row = P_L_JIDO.Count - 1 Then
                 blnKeisen = True
             Else
-                If P_L_JIDO(i_row).Kumi <> P_L_JIDO(i_row + 1).Kumi Then
+                If CType(P_L_JIDO(i_row), PRJ_DBAccess.D_JIDO).Kumi <> CType(P_L_JIDO(i_row + 1), PRJ_DBAccess.D_JIDO).Kumi Then
                     blnKeisen = True
                 End If
             End If
 
             '児童名簿テーブルへ出力
-            setPrintData(P_L_JIDO(i_row), blnKeisen)
+            setPrintData(CType(P_L_JIDO(i_row), PRJ_DBAccess.D_JIDO), blnKeisen)
         Next
 
     End Sub
@@ -135,7 +135,7 @@ Public Module mdlMeibo
             Try
 
                 '兄弟姉妹,児童IDを排除しないため、最後の1件（自分自身を排除しないため）を検索する
-                strbrosis = LD_KYOUDAI.GetKyoudai(DB, P_JIDO.Tel, P_JIDO.Id, P_JIDO.Nendo, PRJ_DBAccess.LIST_D_KYOUDAI.Enum表示区分.名簿, P_JIDO.Name)
+                strbrosis = LD_KYOUDAI.GetKyoudai(DB, P_JIDO.Tel, P_JIDO.Id, P_JIDO.Nendo, PRJ_DBAccess.LIST_D_KYOUDAI.Enum表示区分.名簿印刷, P_JIDO.Name)
 
             Catch ex As Exception
                 Throw

@@ -95,7 +95,7 @@ Public Class F_EditSido
         Else
             cmbGakunen.SelectedValue = P_GAKUNEN
         End If
-        _Gakunen = P_GAKUNEN
+        _Gakunen = cmbGakunen.SelectedValue
         SetKumiCombo()
         ' An empty P_KUMI leaves no class selected.
         If String.IsNullOrEmpty(P_KUMI) Then
@@ -606,7 +606,7 @@ Public Class F_EditSido
 
             With xls
 
-                .OpenBook(dirName)
+                .OpenBook(dirName, "")
 
                 Dim sz As System.Drawing.Size = sprList.CopyToExcel(xls, copyColumn, copyStartRow)
 
@@ -781,6 +781,9 @@ Public Class F_EditSido
     ''' ExecuteSave.
     ''' </summary>
     Private Sub cmbSubject_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbSubject.SelectedIndexChanged
+        ' Under Mono a closing form validates every combo, hidden ones too, and each validation
+        ' raises this event; outside 教科別所見 the combo has no subject.
+        If cmbSubject.SelectedItem Is Nothing Then Exit Sub
         sprList.SaveData(_L_D_SIDO)
         sprList.SetKyokaSyoken(_L_D_SIDO, cmbSubject.SelectedItem.Value)
     End Sub
@@ -842,9 +845,9 @@ Public Class F_EditSido
             OrElse P_MODE = Enum種類.卒業 _
             OrElse P_MODE = Enum種類.備考 _
             OrElse P_MODE = Enum種類.入学時の障害 Then
-                _L_D_JIDO.Update(clsDB)
+                _L_D_JIDO.Update(clsDB, True)
             Else
-                _L_D_SIDO.Update(clsDB)
+                _L_D_SIDO.Update(clsDB, True)
             End If
 
             clsDB.Commit()

@@ -289,21 +289,23 @@ Public Class F_Print1
 
             ' The preview's built-in print button prints straight away. It is swapped for a
             ' look-alike button at the same position so that a click goes through print_start and
-            ' the printer dialog. This relies on Controls(1) being the preview toolbar and
-            ' Items(0) being its print button.
-            Dim ts As ToolStrip = DirectCast(Prt.Controls(1), ToolStrip)
-            Dim PrintToolStripOld As Image = ts.Items(0).Image
-            Dim PrintToolStripNew As New ToolStripButton()
+            ' the printer dialog. This relies on the toolbar being a ToolStrip whose Items(0) is
+            ' the print button; Mono's dialog has no ToolStrip and keeps its own toolbar.
+            Dim ts As ToolStrip = Prt.Controls.OfType(Of ToolStrip)().FirstOrDefault()
+            If ts IsNot Nothing Then
+                Dim PrintToolStripOld As Image = ts.Items(0).Image
+                Dim PrintToolStripNew As New ToolStripButton()
 
-            PrintToolStripNew.DisplayStyle = ToolStripItemDisplayStyle.Image
-            PrintToolStripNew.Image = ts.Items(0).Image
-            PrintToolStripNew.ImageTransparentColor = Color.Magenta
-            PrintToolStripNew.Name = "印刷"
-            PrintToolStripNew.Size = New Size(23, 22)
-            PrintToolStripNew.Text = "印刷"
-            ts.Items.RemoveAt(0)
-            ts.Items.Insert(0, PrintToolStripNew)
-            AddHandler PrintToolStripNew.Click, AddressOf Me.print_start
+                PrintToolStripNew.DisplayStyle = ToolStripItemDisplayStyle.Image
+                PrintToolStripNew.Image = ts.Items(0).Image
+                PrintToolStripNew.ImageTransparentColor = Color.Magenta
+                PrintToolStripNew.Name = "印刷"
+                PrintToolStripNew.Size = New Size(23, 22)
+                PrintToolStripNew.Text = "印刷"
+                ts.Items.RemoveAt(0)
+                ts.Items.Insert(0, PrintToolStripNew)
+                AddHandler PrintToolStripNew.Click, AddressOf Me.print_start
+            End If
 
             Prt.StartPosition = FormStartPosition.CenterScreen
             Prt.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
@@ -413,9 +415,9 @@ Public Class F_Print1
 
         '描画
         If rdbKeisen1.Checked = True Then
-            P_ENTITYPAGE(0).Draw(e.Graphics, PRJ_YorokuSakusei.Entity.Enum作図スタイル.印刷)
+            P_ENTITYPAGE(0).Draw(e.Graphics, PRJ_YorokuSakusei.Entity.Enum作図スタイル.通常)
         Else
-            P_ENTITYPAGE(0).DrawNoKeisen(e.Graphics, PRJ_YorokuSakusei.Entity.Enum作図スタイル.印刷)
+            P_ENTITYPAGE(0).DrawNoKeisen(e.Graphics, PRJ_YorokuSakusei.Entity.Enum作図スタイル.通常)
         End If
         P_ENTITYPAGE(0).DrawText(e.Graphics)
 

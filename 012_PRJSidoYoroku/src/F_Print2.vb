@@ -296,21 +296,23 @@ Public Class F_Print2
 
       Using dlg As New PrintPreviewDialog
 
-        ' This relies on the PrintPreviewDialog keeping its ToolStrip at Controls(1) with the
-        ' print button first. The button is replaced so that printing goes through print_start and
-        ' shows the printer dialog.
-        Dim tlstrip As ToolStrip = CType(dlg.Controls(1), ToolStrip)
-        Dim img As Image = tlstrip.Items(0).Image
-        Dim tl_print As New ToolStripButton()
-        tl_print.DisplayStyle = ToolStripItemDisplayStyle.Image
-        tl_print.Image = tlstrip.Items(0).Image
-        tl_print.ImageTransparentColor = Color.Magenta
-        tl_print.Name = "印刷"
-        tl_print.Size = New Size(23, 22)
-        tl_print.Text = "印刷"
-        tlstrip.Items.RemoveAt(0)
-        tlstrip.Items.Insert(0, tl_print)
-        AddHandler tl_print.Click, AddressOf print_start
+        ' This relies on the PrintPreviewDialog's toolbar being a ToolStrip with the print button
+        ' first; Mono's dialog has no ToolStrip and keeps its own toolbar. The button is replaced
+        ' so that printing goes through print_start and shows the printer dialog.
+        Dim tlstrip As ToolStrip = dlg.Controls.OfType(Of ToolStrip)().FirstOrDefault()
+        If tlstrip IsNot Nothing Then
+          Dim img As Image = tlstrip.Items(0).Image
+          Dim tl_print As New ToolStripButton()
+          tl_print.DisplayStyle = ToolStripItemDisplayStyle.Image
+          tl_print.Image = tlstrip.Items(0).Image
+          tl_print.ImageTransparentColor = Color.Magenta
+          tl_print.Name = "印刷"
+          tl_print.Size = New Size(23, 22)
+          tl_print.Text = "印刷"
+          tlstrip.Items.RemoveAt(0)
+          tlstrip.Items.Insert(0, tl_print)
+          AddHandler tl_print.Click, AddressOf print_start
+        End If
         dlg.StartPosition = FormStartPosition.CenterScreen
         dlg.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
         dlg.WindowState = FormWindowState.Maximized
@@ -395,7 +397,7 @@ Public Class F_Print2
     ' The frame is drawn only when gridlines are on. Without them only text is printed, to go onto
     ' paper that already has a form.
     If (rdbKeisen1.Checked) Then
-      Me.P_ENTITYPAGE(objItem.PageNo).Draw(e.Graphics, Entity.Enum作図スタイル.作図)
+      Me.P_ENTITYPAGE(objItem.PageNo).Draw(e.Graphics, Entity.Enum作図スタイル.通常)
     End If
     Me.P_ENTITYPAGE(objItem.PageNo).DrawText(e.Graphics)
 

@@ -856,7 +856,7 @@ Public Class HyokaHyoteiSpread
             If e.Column = 0 Then Exit Sub
             If e.Row < Me.ActiveSheet.FrozenRowCount Then Exit Sub
 
-            If ColumnList(e.Column - 1).ColumnType <> ComColumnType.Enum列タイプ.数字 Then Exit Sub
+            If ColumnList(e.Column - 1).ColumnType <> ComColumnType.Enum列タイプ.数値 Then Exit Sub
 
             Call CalculateSyuketu(e.Row)
         End If

@@ -40,6 +40,7 @@ Public Class F_Step1
             cdb.BeginTransaction()
 
             GL.clsGlobal.G_M_SYSTEM.SyoshikiMei = strYorokuName
+            GL.clsGlobal.G_M_SYSTEM.Update(cdb)
 
 
             cdb.Commit()

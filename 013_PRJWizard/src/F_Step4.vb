@@ -210,15 +210,24 @@ Public Class F_Step4
     ''' <returns></returns>
     Public Shared Function LoadHimawariJido(ByVal frmParent As System.Windows.Forms.Form, ByVal intReadType As Enum読み込み種別) As Boolean
 
-        Dim db As ComLib.DB.clsDB
-        Dim lstHimaJido As PRJ_DBAccess.LIST_D_JIDO
-
         'ひまわり初期フォルダを選択
         Dim strFileName As String = ComShare.clsUtil.SelectHimawariEx(frmParent, "Data", G_M_SYSTEM.Nendo, String.Empty)
         ' An empty result means the file selection was cancelled.
         If String.IsNullOrEmpty(strFileName) Then
             Return False
         End If
+
+        Return LoadHimawariJido(frmParent, intReadType, strFileName)
+
+    End Function
+
+    ''' <summary>
+    ''' ひまわり先生のデータベース（選択済みのファイル）から児童情報読み込み
+    ''' </summary>
+    Public Shared Function LoadHimawariJido(ByVal frmParent As System.Windows.Forms.Form, ByVal intReadType As Enum読み込み種別, ByVal strFileName As String) As Boolean
+
+        Dim db As ComLib.DB.clsDB
+        Dim lstHimaJido As PRJ_DBAccess.LIST_D_JIDO
 
         ' This same db object is used twice: ConnectHima reads the selected file here, and the
         ' later Connect calls go to the main database.

@@ -123,9 +123,11 @@ Public Class F_Step6
             cn.Connect()
             ' トランザクションスタート
             cn.BeginTransaction()
-            ' システムマスタ更新
-            GL.clsGlobal.G_M_SYSTEM.WizardStep = intNextStep
-            GL.clsGlobal.G_M_SYSTEM.Update(cn)
+            ' システムマスタ更新(基本設定から開いた時はステップを持たない)
+            If ウイザード Then
+                GL.clsGlobal.G_M_SYSTEM.WizardStep = intNextStep
+                GL.clsGlobal.G_M_SYSTEM.Update(cn)
+            End If
 
             ' コミット
             cn.Commit()

@@ -117,11 +117,11 @@ Public Class F_Step8
     Private Function SaveProc(ByVal intNextStep As Integer) As Boolean
         '入力チェック
         If String.IsNullOrEmpty(edtFolder.TextValue) Then
-            MS.clsMsg.ShowMessage(Me, MS.メッセージID.M008, "バックアップを作成する場所")
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.メッセージID.M008, "バックアップを作成する場所")
             edtFolder.Focus()
             Return False
         ElseIf Not System.IO.Directory.Exists(edtFolder.TextValue) Then
-            MS.clsMsg.ShowMessage(Me, MS.メッセージID.M018, "ディレクトリ " & edtFolder.TextValue & " ")
+            ComShare.MS.clsMsg.ShowMessage(Me, ComShare.MS.メッセージID.M018, "ディレクトリ " & edtFolder.TextValue & " ")
             edtFolder.Focus()
             Return False
         End If

@@ -884,7 +884,7 @@ Public Class Entities
                 End If
                 obj.Cells.SetCellRectangle(obj.RowHeight, obj.ColWidth)
                 obj.UpdateP2()
-            Case SelectedCells.Enum選択種別.列範囲
+            Case SelectedCells.Enum選択種別.列
                 For ic = 0 To prmSource.Cols - 1
                     cl = prmSource.MinCol + ic
                     ct = prmTarget.MinCol + ic
@@ -893,7 +893,7 @@ Public Class Entities
                 Next
                 obj.Cells.SetCellRectangle(obj.RowHeight, obj.ColWidth)
                 obj.UpdateP2()
-            Case SelectedCells.Enum選択種別.行範囲
+            Case SelectedCells.Enum選択種別.行
                 For ir = 0 To prmSource.Rows - 1
                     r = prmSource.MinRow + ir
                     rr = prmTarget.MinRow + ir
@@ -902,7 +902,7 @@ Public Class Entities
                 Next
                 obj.Cells.SetCellRectangle(obj.RowHeight, obj.ColWidth)
                 obj.UpdateP2()
-            Case SelectedCells.Enum選択種別.セル範囲
+            Case SelectedCells.Enum選択種別.セル
                 ' A single source cell fills the whole target range. A larger source is copied
                 ' as a block starting at the target's top-left cell. Columns past the end are
                 ' skipped and rows past the end stop the copy.

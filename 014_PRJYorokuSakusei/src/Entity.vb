@@ -37,6 +37,10 @@ Partial Public Class Entity
     End Enum
 
     Public Enum Enum図形種別
+        ''' <summary>
+        ''' 種別の違う図形を選択中(SelectionList.GetEntityType)
+        ''' </summary>
+        複数種類 = 0
         線 = 1
         四角
         表
@@ -129,29 +133,43 @@ Partial Public Class Entity
     ''' <summary>
     ''' Left, Top, Right and Bottom are raw P1 and P2 coordinates with no ordering. For boxes,
     ''' tables and labels, CheckMove refuses resizes that would put P1 right of or below P2.
+    ''' SaveXML writes them and YorokuXml.LoadXML sets them back; the setters go through P1 and P2,
+    ''' so a loaded shape counts as having both points.
     ''' </summary>
-    Public ReadOnly Property Left As Single
+    Public Property Left As Single
         Get
             Return _P1.X
         End Get
+        Set(value As Single)
+            Me.P1 = New PointF(value, _P1.Y)
+        End Set
     End Property
 
-    Public ReadOnly Property Top As Single
+    Public Property Top As Single
         Get
             Return _P1.Y
         End Get
+        Set(value As Single)
+            Me.P1 = New PointF(_P1.X, value)
+        End Set
     End Property
 
-    Public ReadOnly Property Right As Single
+    Public Property Right As Single
         Get
             Return _P2.X
         End Get
+        Set(value As Single)
+            Me.P2 = New PointF(value, _P2.Y)
+        End Set
     End Property
 
-    Public ReadOnly Property Bottom As Single
+    Public Property Bottom As Single
         Get
             Return _P2.Y
         End Get
+        Set(value As Single)
+            Me.P2 = New PointF(_P2.X, value)
+        End Set
     End Property
 
     ''' <summary>
@@ -653,7 +671,7 @@ Partial Public Class Entity
                 If prmStyle = Enum作図スタイル.選択 Then
                     Me.Keisen.Draw(Me.MyEntities, g, New RectangleF(pt1.X, pt1.Y, pt2.X - pt1.X, pt2.Y - pt1.Y), Entity.GetColor(prmStyle, False), True)
                 Else
-                    Me.Keisen.Draw(Me.MyEntities, g, New RectangleF(pt1.X, pt1.Y, pt2.X - pt1.X, pt2.Y - pt1.Y), Entity.GetColor(prmStyle, False))
+                    Me.Keisen.Draw(Me.MyEntities, g, New RectangleF(pt1.X, pt1.Y, pt2.X - pt1.X, pt2.Y - pt1.Y), Entity.GetColor(prmStyle, False), False)
                 End If
             Case Enum図形種別.表, Enum図形種別.ラベル
                 ' While dragging or copying, or while Cells is Nothing, a table or label shows

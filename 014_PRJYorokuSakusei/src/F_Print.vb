@@ -6,8 +6,8 @@ Imports System.Drawing.Printing
 Imports System.Windows.Forms
 Imports ComLib
 Imports System.Math
-Imports Entity
-Imports Entities
+Imports PRJ_YorokuSakusei.Entity
+Imports PRJ_YorokuSakusei.Entities
 Imports ComShare.MS.clsMsg
 
 Public Class F_Print
@@ -48,27 +48,31 @@ Public Class F_Print
             'プレビュー画面の 印刷(&P)Ctrl+Pボタンに機能を追加
             'デフォルトの機能を外す（追加した機能で機能で実行）
             'ToolStrip取得
-            Dim tools As ToolStrip = CType(pdoc.Controls(1), ToolStrip)
-            '印刷ボタンのイメージ確保
-            Dim img As System.Drawing.Image = tools.Items(0).Image
+            Dim tools As ToolStrip = TryCast(pdoc.Controls(1), ToolStrip)
+            ' Mono's preview dialog has a ToolBar there instead; its own print button prints the
+            ' document directly, so only a ToolStrip is rewired.
+            If tools IsNot Nothing Then
+                '印刷ボタンのイメージ確保
+                Dim img As System.Drawing.Image = tools.Items(0).Image
 
 
-            '印刷ボタンのイメージを使いまわし
-            Dim btn As ToolStripButton = New ToolStripButton()
-            btn.DisplayStyle = ToolStripItemDisplayStyle.Image
-            btn.Image = tools.Items(0).Image
-            btn.ImageTransparentColor = Color.Magenta
-            btn.Name = "印刷"
-            btn.Size = New System.Drawing.Size(23, 22)
-            btn.Text = "印刷"
+                '印刷ボタンのイメージを使いまわし
+                Dim btn As ToolStripButton = New ToolStripButton()
+                btn.DisplayStyle = ToolStripItemDisplayStyle.Image
+                btn.Image = tools.Items(0).Image
+                btn.ImageTransparentColor = Color.Magenta
+                btn.Name = "印刷"
+                btn.Size = New System.Drawing.Size(23, 22)
+                btn.Text = "印刷"
 
-            '印刷(&P)Ctrl+Pボタンは機能を外す
-            tools.Items.RemoveAt(0)
-            ' Replaces the preview's own print button so printing goes through print_start and the
-            ' printer dialog instead.
-            tools.Items.Insert(0, btn)
-            '印刷(&P)Ctrl+Pボタンのクリックイベント
-            AddHandler btn.Click, AddressOf print_start
+                '印刷(&P)Ctrl+Pボタンは機能を外す
+                tools.Items.RemoveAt(0)
+                ' Replaces the preview's own print button so printing goes through print_start and the
+                ' printer dialog instead.
+                tools.Items.Insert(0, btn)
+                '印刷(&P)Ctrl+Pボタンのクリックイベント
+                AddHandler btn.Click, AddressOf print_start
+            End If
 
             pdoc.StartPosition = FormStartPosition.CenterScreen
             pdoc.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle

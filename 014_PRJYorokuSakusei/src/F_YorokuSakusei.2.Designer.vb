@@ -1,4 +1,4 @@
-Partial Class F_YorokuSakusei
+﻿Partial Class F_YorokuSakusei
     Inherits ComControl.ComYorokuForm
 
     Friend WithEvents btnPrint As System.Windows.Forms.Button
@@ -25,8 +25,8 @@ Partial Class F_YorokuSakusei
     Friend WithEvents rdbVAlignment2 As System.Windows.Forms.RadioButton
     Friend WithEvents rdbVAlignment1 As System.Windows.Forms.RadioButton
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents numFontSize As Yoroku.YorokuControls.YorokuSingle
-    Friend WithEvents boxLineStyle As Yoroku.YorokuControls.LineStyleBox
+    Friend WithEvents numFontSize As PRJ_YorokuSakusei.YorokuSingle
+    Friend WithEvents boxLineStyle As PRJ_YorokuSakusei.LineStyleBox
     Friend WithEvents btnSave1 As ComControl.ComButton
     Friend WithEvents btnSave2 As ComControl.ComButton
     Friend WithEvents chkCombine As System.Windows.Forms.CheckBox
@@ -37,10 +37,10 @@ Partial Class F_YorokuSakusei
     Friend WithEvents txtDummy As System.Windows.Forms.TextBox
     Friend WithEvents rdbDrawLabel As System.Windows.Forms.RadioButton
     Friend WithEvents rdbVAlignment4 As System.Windows.Forms.RadioButton
-    Friend WithEvents numVIndent As Yoroku.YorokuControls.YorokuNumber
+    Friend WithEvents numVIndent As PRJ_YorokuSakusei.YorokuNumber
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents Panel4 As System.Windows.Forms.Panel
-    Friend WithEvents numHIndent As Yoroku.YorokuControls.YorokuNumber
+    Friend WithEvents numHIndent As PRJ_YorokuSakusei.YorokuNumber
     Friend WithEvents Label9 As System.Windows.Forms.Label
     Friend WithEvents rdbHAlignment4 As System.Windows.Forms.RadioButton
     Friend WithEvents rdbHAlignment3 As System.Windows.Forms.RadioButton

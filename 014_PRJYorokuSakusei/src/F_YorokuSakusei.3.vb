@@ -221,12 +221,12 @@ Partial Public Class F_YorokuSakusei
         '上書き保存の場合
         If Not String.IsNullOrEmpty(書式名) AndAlso sender Is btnSave1 Then
             '上書き保存の確認
-            If ComShare.MS.clsMsg.ShowMessage(Me, M011, "上書き保存") = DialogResult.No Then Return
+            If ComShare.MS.clsMsg.ShowMessage(Me, メッセージID.M011, "上書き保存") = DialogResult.No Then Return
             ' The backup is taken before the overwrite, so the previous file survives a failed
             ' save.
             YorokuCommon.BackupSyoshiki(書式名)
             YorokuCommon.SaveSyoshiki(書式名, _EntityPage)
-            ComShare.MS.clsMsg.ShowMessage(Me, M007, "保存")
+            ComShare.MS.clsMsg.ShowMessage(Me, メッセージID.M007, "保存")
         Else
 
             Using frm As New F_SyoshikiSave
@@ -273,7 +273,7 @@ Partial Public Class F_YorokuSakusei
             Dim Syoshikimei As String = 書式名
             If String.IsNullOrEmpty(Syoshikimei) Then Syoshikimei = "新規書式"
 
-            Dim ret = ComShare.MS.clsMsg.ShowMessage(Me, M013, Syoshikimei)
+            Dim ret = ComShare.MS.clsMsg.ShowMessage(Me, メッセージID.M013, Syoshikimei)
             ' Cancel keeps the form open, Yes saves first, and No closes without saving.
             If ret = Windows.Forms.DialogResult.Cancel Then
                 Exit Sub
@@ -430,7 +430,7 @@ Partial Public Class F_YorokuSakusei
             Me._EntityPage(0).UndoRedoManager.CanUndo OrElse
              Me._EntityPage(1).UndoRedoManager.CanUndo OrElse
              Me._EntityPage(2).UndoRedoManager.CanUndo Then
-            ComShare.MS.clsMsg.ShowMessage(Me, M015)
+            ComShare.MS.clsMsg.ShowMessage(Me, メッセージID.M015)
         Else
             Using frm As New F_SyoshikiHaihu
                 frm.書式名 = Me.書式名
@@ -602,15 +602,19 @@ Partial Public Class F_YorokuSakusei
     End Sub
 
 
-    Private Sub numFontSize_Validating()
-        If _LoadFlag Then Exit Sub
+    ''' <summary>
+    ''' Closing the form validates every child control under Mono, also while no cell is selected
+    ''' (the cell panel is hidden then); there is nothing to apply in that case.
+    ''' </summary>
+    Private Sub numFontSize_Validating() Handles numFontSize.Validating
+        If _LoadFlag OrElse Not pnlCellBase.Visible Then Exit Sub
 
         'フォントサイズ
         Me.Panel1.SetSelectedCellFontSize(CSng(numFontSize.Value))
     End Sub
 
-    Private Sub numBairitu_Validating()
-        If _LoadFlag Then Exit Sub
+    Private Sub numBairitu_Validating() Handles numBairitu.Validating
+        If _LoadFlag OrElse Not pnlCellBase.Visible Then Exit Sub
 
         '文字倍率
         Me.Panel1.SetSelectedCellFontScale(CSng(numBairitu.Value))
@@ -744,13 +748,13 @@ Partial Public Class F_YorokuSakusei
                 pnlLineBase.Visible = True
                 pnlKeisenBase.Visible = False
 
-            Case Entity.Enum図形種別.罫線
+            Case Entity.Enum図形種別.四角
                 pnlLineBase.Visible = False
 
                 boxKeisen.Selections = s
                 pnlKeisenBase.Visible = True
 
-            Case Entity.Enum図形種別.四辺形
+            Case Entity.Enum図形種別.表
                 pnlLineBase.Visible = False
                 pnlKeisenBase.Visible = False
 

@@ -645,11 +645,11 @@ Public Class SelectionList
             Dim minCol As Integer = Math.Min(.Item(0).Col1, .Item(0).Col2)
             Dim maxCol As Integer = Math.Max(.Item(0).Col1, .Item(0).Col2)
 
-            ' 行列 takes the whole table; 行 widens the row range to every row and 列 widens the
+            ' 全体 takes the whole table; 行 widens the row range to every row and 列 widens the
             ' column range to every column. This must stay the same as in HaveCombinedCell, or
             ' the split/merge decision will test a different range than it changes.
             Select Case .Item(0).選択種別
-                Case SelectedCells.Enum選択種別.行列
+                Case SelectedCells.Enum選択種別.全体
                     minRow = 0
                     maxRow = .Item(0).Entity.Cells.RowCount - 1
                     minCol = 0
@@ -722,7 +722,7 @@ Public Class SelectionList
             Dim maxCol As Integer = Math.Max(.Item(0).Col1, .Item(0).Col2)
 
             Select Case .Item(0).選択種別
-                Case SelectedCells.Enum選択種別.行列
+                Case SelectedCells.Enum選択種別.全体
                     minRow = 0
                     maxRow = .Item(0).Entity.Cells.RowCount - 1
                     minCol = 0

@@ -16,6 +16,14 @@ Imports ComShare
 ''' <remarks></remarks>
 Module YorokuCommon
 
+    ''' <summary>
+    ''' 情報種別(EntityPage のページ番号)
+    ''' </summary>
+    Public Enum Enum情報種別
+        生徒 = 0
+        学級 = 1
+        学年 = 2
+    End Enum
 
     ''' <summary>
     ''' 指導要録書式設定開始処理

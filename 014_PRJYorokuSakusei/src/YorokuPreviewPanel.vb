@@ -817,7 +817,7 @@ Public Class YorokuPreviewPanel : Inherits Panel
             ' The menu is closed before the confirmation. Answering No leaves everything
             ' unchanged.
             _ContextMenu.Hide()
-            If clsMsg.ShowMessage(Me.FindForm(), MS.メッセージID.M012, "選択されている図形") = Windows.Forms.DialogResult.No Then Exit Sub
+            If clsMsg.ShowMessage(Me.FindForm(), メッセージID.M012, "選択されている図形") = Windows.Forms.DialogResult.No Then Exit Sub
 
             _Entities.Delete(_Selections)
             _Selections.Clear()
@@ -849,7 +849,7 @@ Public Class YorokuPreviewPanel : Inherits Panel
             End Select
 
             If Not _Entities.AddRow(_Selections, rowN) Then
-                clsMsg.ShowMessage(Me.FindForm(), MS.メッセージID.M014, "行挿入")
+                clsMsg.ShowMessage(Me.FindForm(), メッセージID.M014, "行挿入")
                 Exit Sub
             End If
             CreateEntityImage()
@@ -859,7 +859,7 @@ Public Class YorokuPreviewPanel : Inherits Panel
             ' -1 appends a row after the last one. The menu offers this only when the single
             ' selected row is the last row.
             If Not _Entities.AddRow(_Selections, -1) Then
-                clsMsg.ShowMessage(Me.FindForm(), MS.メッセージID.M014, "行追加")
+                clsMsg.ShowMessage(Me.FindForm(), メッセージID.M014, "行追加")
                 Exit Sub
             End If
             ' The selection follows the new row. Example: row 4 of 5 rows selected gives Row1 =
@@ -906,7 +906,7 @@ Public Class YorokuPreviewPanel : Inherits Panel
                     ColN = _Selections(0).MinCol
             End Select
             If Not _Entities.AddCol(_Selections, ColN) Then
-                clsMsg.ShowMessage(Me.FindForm(), MS.メッセージID.M014, "列挿入")
+                clsMsg.ShowMessage(Me.FindForm(), メッセージID.M014, "列挿入")
                 Exit Sub
             End If
             CreateEntityImage()
@@ -915,7 +915,7 @@ Public Class YorokuPreviewPanel : Inherits Panel
         ElseIf tstr = "列追加" Then
 
             If Not _Entities.AddCol(_Selections, -1) Then
-                clsMsg.ShowMessage(Me.FindForm(), MS.メッセージID.M014, "列追加")
+                clsMsg.ShowMessage(Me.FindForm(), メッセージID.M014, "列追加")
                 Exit Sub
             End If
             _Selections(0).Col1 = _Selections(0).Col1 + 1
@@ -1230,20 +1230,20 @@ Public Class YorokuPreviewPanel : Inherits Panel
         Select Case _Selections.GetMoveType(p).移動種別
             Case Entity.Enum移動種別.なし
                 Me.Cursor = Cursors.Default
-            Case Entity.Enum移動種別.全体
+            Case Entity.Enum移動種別.移動
                 Me.Cursor = Cursors.SizeAll
-            Case Entity.Enum移動種別.始点, Entity.Enum移動種別.終点, Entity.Enum移動種別.NW端, _
-                Entity.Enum移動種別.SE端
+            Case Entity.Enum移動種別.始点, Entity.Enum移動種別.終点, Entity.Enum移動種別.左上, _
+                Entity.Enum移動種別.右下
                 Me.Cursor = Cursors.SizeNWSE
-            Case Entity.Enum移動種別.N端, Entity.Enum移動種別.S端
+            Case Entity.Enum移動種別.上, Entity.Enum移動種別.下
                 Me.Cursor = Cursors.SizeNS
-            Case Entity.Enum移動種別.NE端, Entity.Enum移動種別.SW端
+            Case Entity.Enum移動種別.右上, Entity.Enum移動種別.左下
                 Me.Cursor = Cursors.SizeNESW
-            Case Entity.Enum移動種別.E端, Entity.Enum移動種別.W端
+            Case Entity.Enum移動種別.右, Entity.Enum移動種別.左
                 Me.Cursor = Cursors.SizeWE
-            Case Entity.Enum移動種別.行境界
+            Case Entity.Enum移動種別.行
                 Me.Cursor = Cursors.HSplit
-            Case Entity.Enum移動種別.列境界
+            Case Entity.Enum移動種別.列
                 Me.Cursor = Cursors.VSplit
 
         End Select
@@ -1679,8 +1679,8 @@ Public Class YorokuPreviewPanel : Inherits Panel
         _CopyCell.Col2 = _Selections(0).Col2
     End Sub
     ''' <summary>
-    ''' A single shape pasted from the menu lands at _MenuPos. Ctrl+V and multi-shape pastes use 複数
-    ''' with no position. The pasted shapes become the selection, and _CopyEntity is kept so the
+    ''' A single shape pasted from the menu lands at _MenuPos. Ctrl+V and multi-shape pastes use キーボード
+    ''' (one grid step off the originals). The pasted shapes become the selection, and _CopyEntity is kept so the
     ''' same copy can be pasted again.
     ''' </summary>
     Private Sub PasteEntities(ByVal blnMenu As Boolean)
@@ -1690,10 +1690,10 @@ Public Class YorokuPreviewPanel : Inherits Panel
             If _CopyEntity.Count = 1 Then
                 lisEnt = _Entities.Copy(_CopyEntity, Entities.Enumコピー種類.ポップアップメニュー, _MenuPos)
             Else
-                lisEnt = _Entities.Copy(_CopyEntity, Entities.Enumコピー種類.複数, New PointF(0, 0))
+                lisEnt = _Entities.Copy(_CopyEntity, Entities.Enumコピー種類.キーボード, New PointF(0, 0))
             End If
         Else
-            lisEnt = _Entities.Copy(_CopyEntity, Entities.Enumコピー種類.複数, New PointF(0, 0))
+            lisEnt = _Entities.Copy(_CopyEntity, Entities.Enumコピー種類.キーボード, New PointF(0, 0))
         End If
 
         _Selections.Clear()

@@ -329,7 +329,7 @@ Public Class YorokuSpread
             For col As Integer = 0 To ColumnList.Count - 1
 
                 Select Case ColumnList(col).ColumnType
-                    Case YorokuColumnType.Enum列タイプ.入力
+                    Case YorokuColumnType.Enum列タイプ.テキスト
                         If ColumnList(col).Enabled = True Then
                             ActiveSheet.Cells(rowStart, col).Locked = False
                             ActiveSheet.Cells(rowStart, col).TabStop = True
@@ -455,7 +455,7 @@ Public Class YorokuSpread
                 Else
 
                     Select Case ColumnList(c).ColumnType
-                        Case YorokuColumnType.Enum列タイプ.入力
+                        Case YorokuColumnType.Enum列タイプ.テキスト
                             val = String.Empty
                             tagVal = String.Empty
                             ' An empty cell and a missing baseline both compare as "".

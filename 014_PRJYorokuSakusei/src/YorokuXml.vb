@@ -38,7 +38,7 @@ Public Class YorokuXml
 				If node.Name = "EntityPage" Then
 					' The "index" attribute picks the page. A missing or non-numeric index
 					' fails the whole load.
-					Dim intPageNo As Integer = CType(node.Attributes.Item("index").Value, Integer)
+					Dim intPageNo As Integer = CType(node.Attributes("index").Value, Integer)
 					Dim e As Entities = objEntityPage(intPageNo)
 
 					For Each n As XmlNode In node.ChildNodes

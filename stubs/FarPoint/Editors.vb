@@ -79,6 +79,10 @@ Namespace FarPoint.Win.Spread.CellType
             Return MyBase.ProcessCmdKey(msg, keyData)
         End Function
 
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            If Not EditorMenu.Show(Me, m) Then MyBase.WndProc(m)
+        End Sub
+
         Private Sub PastePlain()
             If Not Clipboard.ContainsText() Then Return
             Dim t = Clipboard.GetText().TrimEnd(ControlChars.Cr, ControlChars.Lf)
@@ -114,6 +118,20 @@ Namespace FarPoint.Win.Spread.CellType
             If Not (Char.IsDigit(e.KeyChar) OrElse "-+.,".IndexOf(e.KeyChar) >= 0) Then e.Handled = True
         End Sub
     End Class
+
+    ''' <summary>
+    ''' The editors show their ContextMenuStrip themselves on WM_CONTEXTMENU: Mono's text box
+    ''' shows its own built-in menu there instead of the strip.
+    ''' </summary>
+    Friend Module EditorMenu
+        Private Const WM_CONTEXTMENU As Integer = &H7B
+
+        Friend Function Show(editor As TextBox, m As Message) As Boolean
+            If m.Msg <> WM_CONTEXTMENU OrElse editor.ContextMenuStrip Is Nothing Then Return False
+            editor.ContextMenuStrip.Show(editor, editor.PointToClient(Cursor.Position))
+            Return True
+        End Function
+    End Module
 
 End Namespace
 
@@ -307,6 +325,10 @@ Namespace FarPoint.Win
             End If
             Return MyBase.ProcessCmdKey(msg, keyData)
         End Function
+
+        Protected Overrides Sub WndProc(ByRef m As Message)
+            If Not Spread.CellType.EditorMenu.Show(Me, m) Then MyBase.WndProc(m)
+        End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
             _down.Add(e.KeyCode)

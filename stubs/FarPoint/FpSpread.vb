@@ -583,6 +583,9 @@ Namespace FarPoint.Win.Spread
                     g.Restore(st)
                 End Try
                 If showButton Then DrawComboButton(g, ComboButtonOf(rect))
+            ElseIf TypeOf _editor Is FpCombo Then
+                ' The combo editor leaves room at the right for its drop button.
+                DrawComboButton(g, ComboButtonOf(rect))
             End If
 
             If d IsNot Nothing AndAlso d.Border IsNot Nothing Then BorderPainter.DrawBorder(g, d.Border, rect, unit)

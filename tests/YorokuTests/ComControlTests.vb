@@ -104,6 +104,26 @@ Public Class ComControlTests
     End Sub
 
     <Fact>
+    Public Sub Combobox_ValueNotInTheListAndValidation_AreNoChange()
+        Using form As New Form
+            Dim box As New ComYorokuCombobox
+            box.Items.Add(New ComYorokuStringItem("男", "", ""))
+            box.Items.Add(New ComYorokuStringItem("女", "", ""))
+            form.Controls.Add(box)
+            Dim changes As Integer = 0
+            AddHandler box.SelectedIndexChanged, Sub() changes += 1
+
+            ' A pupil with no sex shown after one with a sex is no edit.
+            box.SetValue("男")
+            box.SetValue("")
+            Assert.False(box.IsModified)
+            ' Validating every control, as Mono does when a form closes, reports no choice.
+            form.ValidateChildren()
+            Assert.Equal(0, changes)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ComExcel_WritesCellsAndBordersThatReadBack()
         Using t As New TestDB
             Dim user As D_PASSWORD = GL.clsGlobal.G_LOGINUSER
