@@ -180,7 +180,7 @@ Public Class F_DataKanri
             End If
         Next
 
-        ' These calls set the CSV headers in the order ひまわり先生 reads them. Entries with
+        ' These calls set the CSV headers in the order the external app reads them. Entries with
         ' String.Empty have no source property.
         Dim csv As New CsvSupporter
         csv.SetHeader("今年度", "Nendo")

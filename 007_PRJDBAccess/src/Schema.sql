@@ -19,7 +19,7 @@
 -- ・M_EXPORT_YOROKU はバックアップの印で、Backup.CreateTableM_EXPORT がバックアップの
 --   複製にだけ作る(Restore は印の無いファイルを受け付けない)ので、ここでは作らない。
 -- ・M_KANRI は空で始める。LIST_M_KANRI.NextNendo が空の表に最高学年分の年度を作る。
--- ・ひまわり(ConnectHima で開く別のデータベース)の表 M_CLASS, M_SENSEI, D_JIDO_CLASS,
+-- ・外部アプリ(ConnectHima で開く別のデータベース)の表 M_CLASS, M_SENSEI, D_JIDO_CLASS,
 --   D_JIDO_INFO, D_SYUSSEKI_*, D_SIDO_HYOKA … はこのデータベースには無い。
 -- =====================================================================================
 

@@ -171,7 +171,7 @@ Partial Class F_KihonSettei
         Me.lblSenseiSetumei.Name = "lblSenseiSetumei"
         Me.lblSenseiSetumei.Size = New System.Drawing.Size(510, 63)
         Me.lblSenseiSetumei.TabIndex = 1
-        Me.lblSenseiSetumei.TextString = "ひまわり要録システムを使用する先生を登録します。@登録済みの先生の確認・変更は、一覧からおこないます。"
+        Me.lblSenseiSetumei.TextString = "このシステムを使用する先生を登録します。@登録済みの先生の確認・変更は、一覧からおこないます。"
         '
         'btnSensei
         '

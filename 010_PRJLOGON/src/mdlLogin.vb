@@ -53,7 +53,7 @@ Public Module mdlLogin
 
         'アプリケーションの初期処理
         ComShare.clsUtil.SetPathInfo()
-        G_Title = "ひまわり要録システム"
+        G_Title = "指導要録システム"
         G_Version = My.Application.Info.Version.ToString(3)
         ' A relative UpdateUrl is taken from the program's folder, as the paths are.
         G_UpdateUrl = New Uri(New Uri(AppDomain.CurrentDomain.BaseDirectory), ComShare.clsUtil.GetSystemInfo("UpdateUrl")).AbsoluteUri

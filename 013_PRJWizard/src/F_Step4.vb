@@ -222,7 +222,7 @@ Public Class F_Step4
     End Function
 
     ''' <summary>
-    ''' ひまわり先生のデータベース（選択済みのファイル）から児童情報読み込み
+    ''' 外部アプリのデータベース（選択済みのファイル）から児童情報読み込み
     ''' </summary>
     Public Shared Function LoadHimawariJido(ByVal frmParent As System.Windows.Forms.Form, ByVal intReadType As Enum読み込み種別, ByVal strFileName As String) As Boolean
 
