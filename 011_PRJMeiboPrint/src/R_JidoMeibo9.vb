@@ -9,7 +9,8 @@ Public Class R_JidoMeibo9
 
     Private Const 幅 As Single = 7.27F      '用紙幅 8.27 - 左右の余白
     Private Const 行高 As Single = 0.27F
-    Private Const 列数 As Integer = 9
+    ''' <summary>空欄の列の数</summary>
+    Private ReadOnly 列数 As Integer
 
     Private WithEvents PageHeader As PageHeader
     Private WithEvents GroupHeader1 As GroupHeader
@@ -17,7 +18,12 @@ Public Class R_JidoMeibo9
     Private lnKeisen As Line
 
     Public Sub New()
+        Me.New(9)
+    End Sub
+
+    Protected Sub New(ByVal 空欄の列数 As Integer)
         MyBase.New()
+        列数 = 空欄の列数
         InitializeComponent()
     End Sub
 
