@@ -84,6 +84,19 @@ Public Class F_Step1
             Else
 
                 PRJ_YorokuSakusei.mdlInterface.SyoshikiTorikomi(strSRC, strYorokuName)
+                GL.clsGlobal.G_M_SYSTEM.SyoshikiMei = strYorokuName
+                Dim cdb As New ComLib.DB.clsDB
+                cdb.Connect()
+                Try
+                    cdb.BeginTransaction()
+                    GL.clsGlobal.G_M_SYSTEM.Update(cdb)
+                    cdb.Commit()
+                Catch ex As Exception
+                    cdb.RollBack()
+                    Throw
+                Finally
+                    cdb.DisConnect(True)
+                End Try
 
                 lblMessage.Visible = True
                 picLoaded.Visible = True

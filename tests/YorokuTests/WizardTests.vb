@@ -85,6 +85,36 @@ Public Class WizardTests
         End Try
     End Function
 
+#Region "様式の取り込み"
+
+    <Fact>
+    Public Sub Step1_ALayoutPickedFromAFolderBecomesTheLayoutInUse()
+        Using t As New TestDB
+            Prepare(t)
+            Path.P_DefaultSyoshiki = String.Empty
+            Path.P_XmlPass = IO.Path.Combine(t.Folder, "Xml")
+            IO.Directory.CreateDirectory(Path.P_XmlPass)
+            Dim package As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Syoshiki", "Default")
+            Using frm As New F_Step1
+                frm.Show()
+                ' フォルダの選択(Mono の FolderBrowserDialog の画面)でパッケージを選んで OK
+                Drive(Sub() Press(frm, "btnSelect"),
+                    Function(f)
+                        If f.GetType().Name <> "DialogForm" Then Return CloseMessage(f)
+                        Dim dlg As FolderBrowserDialog = CType(f.GetType().GetField("owner", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f), FolderBrowserDialog)
+                        dlg.SelectedPath = package
+                        f.DialogResult = DialogResult.OK
+                        Return True
+                    End Function)
+            End Using
+
+            Assert.Equal("小学校指導要録", Fill(t, "SELECT SyoshikiMei FROM M_SYSTEM").Rows(0)(0))
+            Assert.Equal("小学校指導要録", clsGlobal.G_M_SYSTEM.SyoshikiMei)
+        End Using
+    End Sub
+
+#End Region
+
 #Region "専用シートからの取り込み"
 
     ''' <summary>専用シート: 1 行目が項目名、2 行目から 1 行に 1 人(列は ExcelData の並び)</summary>
