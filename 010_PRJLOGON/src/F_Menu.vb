@@ -76,7 +76,13 @@ Public Class F_Menu
                 End Using
             Case ComYorokuFormJ.Enum画面種別.データ管理
                 Using frm As New PRJ_DataKanri.F_DataKanri
-                    frm.ShowDialog(Me)
+                    If frm.ShowDialog(Me) = DialogResult.Abort Then
+                        '復元した: 起動と同じく読み直し、ログインに戻る(先生とパスワードも復元したもの)
+                        LoadGlobals()
+                        LoadCurrentSyoshiki()
+                        P_LOGOUT = True
+                        Me.Close()
+                    End If
                 End Using
             Case ComYorokuFormJ.Enum画面種別.新年度のクラス編成
                 '次の年度を始めて(設定の途中なら続きから)、新年度の設定のステップへ

@@ -156,7 +156,7 @@ Public Module mdlLogin
     ''' <summary>
     ''' 今の様式(M_SYSTEM.SyoshikiMei)と書式設定(PRJ_YorokuSakusei.YorokuGlobal)を読む。
     ''' </summary>
-    Private Sub LoadCurrentSyoshiki()
+    Public Sub LoadCurrentSyoshiki()
 
         Dim DB As New clsDB
         DB.Connect()

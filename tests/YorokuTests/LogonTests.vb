@@ -196,6 +196,40 @@ Public Class LogonTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' データ管理で復元すると、メニューは読み直してログインに戻る: 先生は復元したものだけ。
+    ''' </summary>
+    <Fact>
+    Public Sub Menu_AfterARestore_ReadsTheRestoredDataAndGoesBackToTheLogin()
+        Using t As New TestDB
+            mdlLogin.LoadGlobals()
+            AddUser(t, "管理", User.管理者)
+            G_LOGINUSER = G_D_PASSWORD(0)
+            Dim backup As String = IO.Path.Combine(t.Folder, "Data.db")
+            IO.File.Copy(t.DBPath, backup)
+            Dim db As New clsDB
+            db.Connect(backup)
+            ComShare.Backup.CreateTableM_EXPORT(db)
+            db.DisConnect(True)
+            AddUser(t, "追加", User.教諭)
+
+            ' データ管理 → 復元 → 復元の画面でバックアップを復元する(各画面は一度だけ扱う)
+            Dim handled As New HashSet(Of Form)
+            Using frm As New F_Menu
+                Drive(frm, New List(Of String), Sub(dlg)
+                                                    If Not handled.Add(dlg) Then Return
+                                                    If TypeOf dlg Is PRJ_DataKanri.F_Restore Then
+                                                        dlg.BeginInvoke(New Action(Sub() If CType(dlg, PRJ_DataKanri.F_Restore).RestoreFile(backup) Then dlg.DialogResult = DialogResult.OK))
+                                                    ElseIf TypeOf dlg Is PRJ_DataKanri.F_DataKanri Then
+                                                        dlg.BeginInvoke(New Action(Sub() Press(dlg, "btnRecover")))
+                                                    End If
+                                                End Sub, Sub() Press(frm, "btnDataKanri"))
+                Assert.True(frm.P_LOGOUT)
+            End Using
+            Assert.Equal({"管理"}, G_D_PASSWORD.Cast(Of D_PASSWORD)().Select(Function(u) u.UserName).ToArray())
+        End Using
+    End Sub
+
 #Region "helpers"
 
     ''' <summary>Adds a teacher with password "abcd" and makes this machine remember them.</summary>
