@@ -122,7 +122,9 @@ Namespace Global.AdvanceSoftware.ExcelCreator.Xls
             clone.IsSelected = False
             Dim name As String = SafeSheetName(sheetName)
             Book.SetSheetName(Book.GetSheetIndex(clone), name)
-            Book.SetSheetOrder(name, Math.Max(0, Math.Min(dest, Book.NumberOfSheets - 1)))
+            ' The clone is last; NPOI's .xls SetSheetOrder to the place a sheet already has loses
+            ' its sheet-record position, and a later RemoveSheetAt then drops a style or format record.
+            If dest < Book.NumberOfSheets - 1 Then Book.SetSheetOrder(name, Math.Max(0, dest))
         End Sub
 
         ''' <summary>Deletes count sheets starting at index.</summary>

@@ -221,6 +221,46 @@ Public Class JidoInfoTests
     End Sub
 
     <Fact>
+    Public Sub JidoKihonExcel_WholeClass_WritesOneSheetPerPupilThatReadsBack()
+        Using t As New TestDB
+            Dim n As Integer = School(t)
+            Dim more As New LIST_D_JIDO
+            For k As Integer = 3 To 12
+                more.Add(New D_JIDO With {.Nendo = n, .Gakunen = 3, .Kumi = "1", .Syuseki = k, .Name = "児童 " & k, .FName = "じどう", .Sex = "男"})
+            Next
+            Dim db As ComLib.DB.clsDB = t.Open()
+            more.Update(db, False)
+            db.DisConnect()
+            Dim list As LIST_D_JIDO = Pupils(n, 3, "1")
+            Dim path As String = IO.Path.Combine(t.Folder, "基本情報.xls")
+            ' 出力範囲は「検索条件すべて」、保存先は Mono の保存画面に書いて OK
+            Using answer As Timer = WhenShown(Sub(f)
+                                                  If TypeOf f Is F_Print Then
+                                                      Find(Of ComYorokuCheckBox)(f, "chkAll").Checked = True
+                                                      Press(Find(Of Control)(f, "btnOK"))
+                                                  ElseIf TypeOf f Is ComYorokuMessageA Then
+                                                      Press(Find(Of Control)(f, "btnOK"))
+                                                  Else
+                                                      f.Controls.OfType(Of ComboBox)().Single(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = path
+                                                      DirectCast(f.AcceptButton, Button).PerformClick()
+                                                  End If
+                                              End Sub),
+                  frm As F_JidoKihon = Kihon(list, list(0))
+                Press(Find(Of Control)(frm, "btnExcel"))
+            End Using
+
+            Using fs As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.Read)
+                Dim book = NPOI.SS.UserModel.WorkbookFactory.Create(fs)
+                Dim pupils = list.Cast(Of D_JIDO)()
+                Assert.Equal(pupils.Select(Function(j) j.Id.ToString("D8") & j.Name).ToArray(),
+                             Enumerable.Range(0, book.NumberOfSheets).Select(Function(i) book.GetSheetName(i)).ToArray())
+                Assert.Equal(pupils.Select(Function(j) j.Name).ToArray(),
+                             Enumerable.Range(0, book.NumberOfSheets).Select(Function(i) book.GetSheetAt(i).GetRow(4).GetCell(7).ToString()).ToArray())
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub JidoInfoExcel_WritesOneRowPerPupilUnderTheTemplateHeadings()
         Using t As New TestDB
             School(t)
