@@ -606,7 +606,8 @@ Public Class F_EditSido
 
             With xls
 
-                .OpenBook(dirName, "")
+                ' ExcelMakeDialog が保存先に写した雛形を開く
+                .OpenBook(dirName, dirName)
 
                 Dim sz As System.Drawing.Size = sprList.CopyToExcel(xls, copyColumn, copyStartRow)
 

@@ -5,7 +5,7 @@ Imports PRJ_DBAccess
 Imports PRJ_SidoYoroku
 Imports Xunit
 
-''' <summary>指導要録(012): 項目ごとの編集画面の保存と全員に貼り付け、入力できる年の範囲、様式1の印刷の既定値</summary>
+''' <summary>指導要録(012): 項目ごとの編集画面の保存と全員に貼り付け、Excel 出力、入力できる年の範囲、様式1の印刷の既定値</summary>
 Public Class SidoYorokuTests
 
     ''' <summary>
@@ -130,6 +130,34 @@ Public Class SidoYorokuTests
             Dim dt As DataTable = Query(t, "SELECT strSyoken FROM D_SIDO WHERE intNendo = @p0 AND bytNen = 3", n)
             Assert.Equal(3, dt.Rows.Count)
             Assert.All(dt.Rows.Cast(Of DataRow), Sub(r) Assert.Equal("学級全体で協力した。", r(0).ToString))
+        End Using
+    End Sub
+
+    ''' <summary>学習の記録の Excel出力: 保存先を選ぶと雛形の見出し(2・3 行目)の下、4 行目から児童の値</summary>
+    <Fact>
+    Public Sub EditSidoExcel_StudyRecord_PupilsValuesUnderTheHeadings()
+        Using t As New TestDB
+            Dim n As Integer = School(t)
+            Dim path As String = IO.Path.Combine(t.Folder, "学習の記録.xls")
+            Using frm As F_EditSido = Edit(F_EditSido.Enum種類.学習のようす, n)
+                Dim spr As SidoYorokuSpread = Find(Of SidoYorokuSpread)(frm, "sprList")
+                spr.Cell(spr.ActiveSheet.FrozenRowCount, "Hyoka1_0").Value = "A"
+                ' 保存先の画面(Mono の SaveFileDialog)には名前を入れて保存を、終わりのメッセージには OK を押す
+                Using timer As Timer = WhenShown(Sub(f)
+                                                     Dim name As ComboBox = f.Controls.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.Text = "学習の記録.xls")
+                                                     If name Is Nothing Then f.DialogResult = DialogResult.OK : Return
+                                                     name.Text = path
+                                                     f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                                                 End Sub)
+                    Press(Find(Of Control)(frm, "btnExcel"))
+                End Using
+            End Using
+
+            Using fs As New IO.FileStream(path, IO.FileMode.Open, IO.FileAccess.Read)
+                Dim sheet = NPOI.SS.UserModel.WorkbookFactory.Create(fs).GetSheetAt(0)
+                Assert.Equal({"年度", "児童氏名", "国語"}, {0, 4, 5}.Select(Function(c) sheet.GetRow(1).GetCell(c).ToString()).ToArray())
+                Assert.Equal({"青木 一郎", "A"}, {4, 5}.Select(Function(c) sheet.GetRow(3).GetCell(c).ToString()).ToArray())
+            End Using
         End Using
     End Sub
 
