@@ -40,7 +40,8 @@ Namespace Global.GrapeCity.ActiveReports.Document
             If Pages.Count = 0 Then Return False
             Using pd As New PrintDocument()
                 pd.DocumentName = If(String.IsNullOrEmpty(Name), "Report", Name)
-                pd.DefaultPageSettings.Landscape = Landscape
+                ' A landscape report goes as paper of the page's shape: Mono's landscape option
+                ' turns every page after the first on CUPS.
                 pd.DefaultPageSettings.Margins = New System.Drawing.Printing.Margins(0, 0, 0, 0)
                 Try
                     pd.DefaultPageSettings.PaperSize = FindPaper(pd.PrinterSettings)
@@ -65,8 +66,9 @@ Namespace Global.GrapeCity.ActiveReports.Document
                 AddHandler pd.PrintPage,
                     Sub(sender, e)
                         Dim g = e.Graphics
-                        g.PageUnit = GraphicsUnit.Pixel
-                        Dim dpi = g.DpiX
+                        ' Mono's print job puts text where it is drawn only in Point units (Pixel units miss the paper).
+                        g.PageUnit = GraphicsUnit.Point
+                        Dim dpi = 72.0F
                         ' The graphics origin is the printable area's corner; move it to the paper's.
                         Dim hx = 0.0F, hy = 0.0F
                         Try
@@ -85,9 +87,9 @@ Namespace Global.GrapeCity.ActiveReports.Document
 
         Private Function FindPaper(settings As PrinterSettings) As PaperSize
             For Each p As PaperSize In settings.PaperSizes
-                If p.Kind = PaperKind AndAlso PaperKind <> PaperKind.Custom Then Return p
+                If p.Kind = PaperKind AndAlso PaperKind <> PaperKind.Custom AndAlso Not Landscape Then Return p
             Next
-            Dim w = Math.Min(PageWidth, PageHeight), h = Math.Max(PageWidth, PageHeight)
+            Dim w = PageWidth, h = PageHeight
             Return New PaperSize("Custom", CInt(w * 100), CInt(h * 100))
         End Function
 
@@ -122,8 +124,8 @@ Namespace Global.GrapeCity.ActiveReports.Document
         End Sub
 
         ''' <summary>
-        ''' Draws the page on g (whose PageUnit must be Pixel) with its top-left corner at
-        ''' (x, y) pixels and pixelsPerInch pixels to the inch.
+        ''' Draws the page on g (whose PageUnit must be Pixel, or Point on paper) with its top-left
+        ''' corner at (x, y) and pixelsPerInch of those units to the inch.
         ''' </summary>
         Public Sub Draw(g As Graphics, x As Single, y As Single, pixelsPerInch As Single)
             Dim state = g.Save()

@@ -78,4 +78,41 @@ Public Class MeiboPrintTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' 紙に出した名簿に文字が載り、横向きの帳票はどのページも右端の列まで横向きで載る。
+    ''' 既定のプリンター(PDF プリンター、../shared/print-setup.sh)が $HOME/PDF に置いた PDF を読む。
+    ''' </summary>
+    <Fact>
+    Public Sub PrintedRoster_HoldsItsTextOnEveryLandscapePage()
+        Using t As New TestDB
+            AddPupils(t)
+            mdlMeibo.m_PrintSyurui = mdlMeibo.Enum帳票種類.児童名簿
+            Dim since As DateTime = DateTime.Now
+            Using frm As New F_Viewer
+                frm.DT_JIDO = BuildMeibo(2026, 2, vbTab)
+                frm.Show()
+                Assert.True(frm.Controls.OfType(Of GrapeCity.ActiveReports.Viewer.Win.Viewer)().Single().Document.Print(False, False))
+                frm.Close()
+            End Using
+
+            Dim folder As String = IO.Path.Combine(Environment.GetEnvironmentVariable("HOME"), "PDF")
+            Dim text As String = String.Empty
+            For i As Integer = 1 To 120
+                For Each pdf As String In If(IO.Directory.Exists(folder), IO.Directory.GetFiles(folder, "*.pdf"), {})
+                    If IO.File.GetLastWriteTime(pdf) < since Then Continue For
+                    Using p As Process = Process.Start(New ProcessStartInfo("pdftotext", "-layout """ & pdf & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                        Dim s As String = p.StandardOutput.ReadToEnd()
+                        p.WaitForExit()
+                        If s.Contains("山田 太郎") AndAlso s.Contains("鈴木 三郎") Then text = s : IO.File.Delete(pdf)
+                    End Using
+                Next
+                If text <> String.Empty Then Exit For
+                Threading.Thread.Sleep(500)
+            Next
+
+            Assert.Contains("011-111-1111", text)
+            Assert.Equal(2, Split(text, "連絡先２").Length - 1)
+        End Using
+    End Sub
+
 End Class
