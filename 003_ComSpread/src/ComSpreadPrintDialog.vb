@@ -600,7 +600,7 @@ Public Class ComSpreadPrintDialog
         prePop.ShowIcon = False
         ' The toolbar is found among the dialog's controls. Items 3 to 7 of a ToolStrip toolbar
         ' are the print, page setup and zoom items; Mono's dialog has no ToolStrip and keeps its
-        ' own toolbar as it is.
+        ' own toolbar, whose print button the grid's PrintSheet joins to the print.
         Dim stp As ToolStrip = prePop.Controls.OfType(Of ToolStrip)().FirstOrDefault()
         If stp IsNot Nothing Then
             stp.Items(3).Visible = False ' 印刷ボタン

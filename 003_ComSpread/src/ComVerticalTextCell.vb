@@ -55,6 +55,15 @@ Public Class ComVerticalTextCell
             Dim font As System.Drawing.Font = New System.Drawing.Font _
                 (appearance.Font.FontFamily, appearance.Font.Size * zoomFactor)
 
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                ' libgdiplus draws vertical text as nothing: under Mono the characters are set one
+                ' per line in columns as high as the cell, right to left unless aligned left.
+                Dim t = value.ToString(), n = Math.Max(1, CInt(Math.Floor(r.Height / g.MeasureString(t, font).Height)))
+                Dim rtl = appearance.HorizontalAlignment <> FarPoint.Win.Spread.CellHorizontalAlignment.Left, cols = Enumerable.Range(0, (t.Length + n - 1) \ n)
+                sf = New System.Drawing.StringFormat With {.Alignment = If(rtl, Drawing.StringAlignment.Far, Drawing.StringAlignment.Near)}
+                value = String.Join(vbLf, Enumerable.Range(0, Math.Min(n, t.Length)).Select(Function(i) String.Concat(If(rtl, cols.Reverse(), cols).Where(Function(c) c * n + i < t.Length).Select(Function(c) t(c * n + i)))))
+            End If
+
             ' Measuring within r.Size makes sizeF the wrapped text block bounded by the cell,
             ' which the offsets below centre.
             Dim sizeF As System.Drawing.SizeF = _

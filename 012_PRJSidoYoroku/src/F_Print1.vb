@@ -290,7 +290,9 @@ Public Class F_Print1
             ' The preview's built-in print button prints straight away. It is swapped for a
             ' look-alike button at the same position so that a click goes through print_start and
             ' the printer dialog. This relies on the toolbar being a ToolStrip whose Items(0) is
-            ' the print button; Mono's dialog has no ToolStrip and keeps its own toolbar.
+            ' the print button; Mono's dialog has a ToolBar instead, whose first button is joined
+            ' to print_start after the standard print controller is put back (Mono's preview leaves
+            ' its own on the document).
             Dim ts As ToolStrip = Prt.Controls.OfType(Of ToolStrip)().FirstOrDefault()
             If ts IsNot Nothing Then
                 Dim PrintToolStripOld As Image = ts.Items(0).Image
@@ -305,6 +307,9 @@ Public Class F_Print1
                 ts.Items.RemoveAt(0)
                 ts.Items.Insert(0, PrintToolStripNew)
                 AddHandler PrintToolStripNew.Click, AddressOf Me.print_start
+            Else
+                Dim tb As ToolBar = Prt.Controls.OfType(Of ToolBar)().First()
+                AddHandler tb.ButtonClick, Sub(s, ev) If ev.Button Is tb.Buttons(0) Then PrintDocument1.PrintController = New StandardPrintController() : print_start(s, ev)
             End If
 
             Prt.StartPosition = FormStartPosition.CenterScreen
@@ -403,6 +408,8 @@ Public Class F_Print1
         P_ENTITYPAGE(0).Origin = New PointF(margin_x, margin_y)            '原点の設定
         P_ENTITYPAGE(0).DpiX = e.Graphics.DpiX                             'グラフィックの解像度を設定する
         P_ENTITYPAGE(0).DpiY = e.Graphics.DpiY                             'グラフィックの解像度を設定する
+        ' A Mono print job sets its text in points (see EntityCell.DrawText): its pixels are 1/72 inch.
+        If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not Me.PrintDocument1.PrintController.IsPreview Then P_ENTITYPAGE(0).DpiX = 72 : P_ENTITYPAGE(0).DpiY = 72
         P_ENTITYPAGE(0).Print = Not _Preview
 
         ' Origin and margins above are in millimetres, so the page unit has to be switched before

@@ -297,8 +297,10 @@ Public Class F_Print2
       Using dlg As New PrintPreviewDialog
 
         ' This relies on the PrintPreviewDialog's toolbar being a ToolStrip with the print button
-        ' first; Mono's dialog has no ToolStrip and keeps its own toolbar. The button is replaced
-        ' so that printing goes through print_start and shows the printer dialog.
+        ' first; Mono's dialog has a ToolBar instead, whose first button is joined to print_start
+        ' after the standard print controller is put back (Mono's preview leaves its own on the
+        ' document). The button is replaced so that printing goes through print_start and shows
+        ' the printer dialog.
         Dim tlstrip As ToolStrip = dlg.Controls.OfType(Of ToolStrip)().FirstOrDefault()
         If tlstrip IsNot Nothing Then
           Dim img As Image = tlstrip.Items(0).Image
@@ -312,6 +314,9 @@ Public Class F_Print2
           tlstrip.Items.RemoveAt(0)
           tlstrip.Items.Insert(0, tl_print)
           AddHandler tl_print.Click, AddressOf print_start
+        Else
+          Dim tb As ToolBar = dlg.Controls.OfType(Of ToolBar)().First()
+          AddHandler tb.ButtonClick, Sub(s, ev) If ev.Button Is tb.Buttons(0) Then PrintDocument1.PrintController = New StandardPrintController() : print_start(s, ev)
         End If
         dlg.StartPosition = FormStartPosition.CenterScreen
         dlg.FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
@@ -383,6 +388,8 @@ Public Class F_Print2
     Me.P_ENTITYPAGE(objItem.PageNo).Origin = New PointF(dblMarginX, dblMarginY)
     Me.P_ENTITYPAGE(objItem.PageNo).DpiX = e.Graphics.DpiX
     Me.P_ENTITYPAGE(objItem.PageNo).DpiY = e.Graphics.DpiY
+    ' A Mono print job sets its text in points (see EntityCell.DrawText): its pixels are 1/72 inch.
+    If Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not PrintDocument1.PrintController.IsPreview Then Me.P_ENTITYPAGE(objItem.PageNo).DpiX = 72 : Me.P_ENTITYPAGE(objItem.PageNo).DpiY = 72
     Me.P_ENTITYPAGE(objItem.PageNo).Print = Not Me._Preview
 
     ' Origin and the drawing code work in millimetres, so PageUnit must be Millimeter before Draw

@@ -459,15 +459,19 @@ Public Class EntityCell
                 End Using
 
             Else
+                ' libgdiplus lays out a Mono print job's text right only in Point units, and draws a
+                ' point-sized font there 4/3 too large: there the text is set in points (the print
+                ' handlers count its pixels at 72 dpi) and sized in pixels.
+                Dim monoPrint As Boolean = MyEntities.Print AndAlso Type.GetType("Mono.Runtime") IsNot Nothing
                 ' f is already scaled by DrawScale for direct drawing. f2 stays unscaled because
                 ' KinsokuPrint applies the scale itself after measuring.
-                Dim f As New Font(FontName, FontSize * MyEntities.DrawScale, fs, GraphicsUnit.Point, 1, Vertical)
-                Dim f2 As New Font(FontName, FontSize, fs, GraphicsUnit.Point, 1, Vertical)
+                Dim f As New Font(FontName, FontSize * MyEntities.DrawScale, fs, If(monoPrint, GraphicsUnit.Pixel, GraphicsUnit.Point), 1, Vertical)
+                Dim f2 As New Font(FontName, FontSize, fs, If(monoPrint, GraphicsUnit.Pixel, GraphicsUnit.Point), 1, Vertical)
 
                 Dim rPx As Rectangle = MyEntities.ScalingPx(r)
                 Dim rPx2 As Rectangle = MyEntities.ScalingPx(r, 1)
 
-                g.PageUnit = GraphicsUnit.Pixel
+                g.PageUnit = If(monoPrint, GraphicsUnit.Point, GraphicsUnit.Pixel)
 
                 If HAlignment = Enum水平文字位置.均等割付 OrElse VAlignment = Enum垂直文字位置.均等割付 Then
                     '' 均等割付

@@ -49,8 +49,9 @@ Public Class F_Print
             'デフォルトの機能を外す（追加した機能で機能で実行）
             'ToolStrip取得
             Dim tools As ToolStrip = TryCast(pdoc.Controls(1), ToolStrip)
-            ' Mono's preview dialog has a ToolBar there instead; its own print button prints the
-            ' document directly, so only a ToolStrip is rewired.
+            ' Mono's preview dialog has a ToolBar there instead, whose own print button does not
+            ' print; its first button is joined to print_start below, after the standard print
+            ' controller is put back (Mono's preview leaves its own on the document).
             If tools IsNot Nothing Then
                 '印刷ボタンのイメージ確保
                 Dim img As System.Drawing.Image = tools.Items(0).Image
@@ -72,6 +73,9 @@ Public Class F_Print
                 tools.Items.Insert(0, btn)
                 '印刷(&P)Ctrl+Pボタンのクリックイベント
                 AddHandler btn.Click, AddressOf print_start
+            Else
+                Dim tb As ToolBar = pdoc.Controls.OfType(Of ToolBar)().First()
+                AddHandler tb.ButtonClick, Sub(s, ev) If ev.Button Is tb.Buttons(0) Then PrintDocument1.PrintController = New StandardPrintController() : print_start(s, ev)
             End If
 
             pdoc.StartPosition = FormStartPosition.CenterScreen
@@ -132,6 +136,8 @@ Public Class F_Print
         P_ENTITYPAGE.Item(_lstPage(_Index)).Origin = New Point(CInt(leftMergin), CInt(topMergin))
         P_ENTITYPAGE.Item(_lstPage(_Index)).DpiX = e.Graphics.DpiX
         P_ENTITYPAGE.Item(_lstPage(_Index)).DpiY = e.Graphics.DpiY
+        ' A Mono print job sets its text in points (see EntityCell.DrawText): its pixels are 1/72 inch.
+        If System.Type.GetType("Mono.Runtime") IsNot Nothing AndAlso Not PrintDocument1.PrintController.IsPreview Then P_ENTITYPAGE.Item(_lstPage(_Index)).DpiX = 72 : P_ENTITYPAGE.Item(_lstPage(_Index)).DpiY = 72
         P_ENTITYPAGE.Item(_lstPage(_Index)).ValueManager.NOVALUE = chkLayout.Checked
         P_ENTITYPAGE.Item(_lstPage(_Index)).Print = Not _Preview
 

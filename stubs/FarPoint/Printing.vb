@@ -81,7 +81,8 @@ Namespace FarPoint.Win.Spread
                 Dim toPrinter = False
                 AddHandler doc.BeginPrint,
                     Sub(sender As Object, e As PrintEventArgs)
-                        toPrinter = e.PrintAction = PrintAction.PrintToPrinter
+                        ' Mono leaves PrintAction unset, so the controller tells a print job from a preview.
+                        toPrinter = Not doc.PrintController.IsPreview
                         If toPrinter AndAlso pi.Preview AndAlso pi.ShowPrintDialog Then
                             Using pd As New PrintDialog() With {.Document = doc, .UseEXDialog = True}
                                 If pd.ShowDialog() <> DialogResult.OK Then
@@ -95,7 +96,11 @@ Namespace FarPoint.Win.Spread
                     End Sub
                 AddHandler doc.PrintPage,
                     Sub(sender As Object, e As PrintPageEventArgs)
-                        e.Graphics.PageUnit = GraphicsUnit.Display
+                        ' libgdiplus draws a Mono print job in points whatever the page unit, and clips in
+                        ' the page unit: there the page is drawn in points, scaled from 1/100 inch.
+                        Dim k = If(toPrinter AndAlso Type.GetType("Mono.Runtime") IsNot Nothing, 0.72F, 1.0F)
+                        e.Graphics.PageUnit = If(k < 1, GraphicsUnit.Point, GraphicsUnit.Display)
+                        e.Graphics.ScaleTransform(k, k)
                         Dim ox = If(toPrinter, -e.PageSettings.HardMarginX, 0.0F)
                         Dim oy = If(toPrinter, -e.PageSettings.HardMarginY, 0.0F)
                         pager.RenderPage(e.Graphics, page, ox, oy)
@@ -106,6 +111,11 @@ Namespace FarPoint.Win.Spread
                 If pi.Preview Then
                     Dim dlg = If(_previewDialog, New PrintPreviewDialog())
                     dlg.Document = doc
+                    ' Mono's preview has a ToolBar whose own print button does not print, and it leaves
+                    ' its preview controller on the document: its first button prints the document
+                    ' through the standard controller, as the print button of a ToolStrip preview does.
+                    Dim tb = dlg.Controls.OfType(Of ToolBar)().FirstOrDefault()
+                    If tb IsNot Nothing Then AddHandler tb.ButtonClick, Sub(s, e) If e.Button Is tb.Buttons(0) Then doc.PrintController = New StandardPrintController() : doc.Print()
                     RaiseEvent PrintPreviewShowing(Me, New PrintPreviewShowingEventArgs(dlg, dlg.PrintPreviewControl))
                     dlg.ShowDialog(owner)
                     If dlg IsNot _previewDialog Then dlg.Dispose()

@@ -215,4 +215,76 @@ Public Class ComSpreadTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' 横向きのグリッド印刷: Mono のプレビュー(ToolBar)の印刷ボタンがプリンタの選択を出し、横向きの 1 ページ
+    ''' (全列)をプレビューでなく印刷し始める(印刷そのものは止める)
+    ''' </summary>
+    <Fact>
+    Public Sub PrintDialog_Landscape_PreviewPrintButtonAsksForThePrinterAndPrintsAllColumnsOnOnePage()
+        Using t As New TestDB, host As New Form
+            Dim saved = ComShare.GL.clsGlobal.G_LOGINUSER
+            ComShare.GL.clsGlobal.G_LOGINUSER = New D_PASSWORD With {.Id = 1}
+            Try
+                Dim spr = NewSpread(host)
+                spr.SetData(ListOf(Pupil(1, "山田 太郎", 2018, 4, 10), Pupil(2, "佐藤 花子", 2018, 5, 11)))
+                Dim sprPrint As New ComPrintSpread
+                sprPrint.Initialize(spr, 2, True)
+                Dim seen As New List(Of String)
+                AddHandler sprPrint.PrintPreviewShowing,
+                    Sub(s, e)
+                        Dim doc = e.PreviewDialog.Document
+                        AddHandler doc.BeginPrint, Sub(d, p)
+                                                       seen.Add(If(doc.PrintController.IsPreview, "preview", "print"))
+                                                       p.Cancel = True
+                                                   End Sub
+                        AddHandler e.PreviewDialog.Shown,
+                            Sub(f, a) e.PreviewDialog.BeginInvoke(New MethodInvoker(
+                                Sub()
+                                    e.PreviewControl.Refresh()
+                                    Dim tb = e.PreviewDialog.Controls.OfType(Of ToolBar)().Single()
+                                    GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(0))})
+                                    e.PreviewDialog.Close()
+                                End Sub))
+                    End Sub
+                ' プリンタの選択を OK で閉じるタイマー
+                Using timer As New Timer With {.Interval = 50}
+                    AddHandler timer.Tick, Sub()
+                                               For Each f In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().DeclaringType Is GetType(CommonDialog)).ToList()
+                                                   seen.Add(f.Text)
+                                                   f.DialogResult = DialogResult.OK
+                                               Next
+                                           End Sub
+                    timer.Start()
+                    Using frm As New ComSpreadPrintDialog With {.Title = "出欠の記録", .FormName = "出欠の記録", .PAPER_FIX = True}
+                        frm.FpSpread = sprPrint
+                        frm.Show(host)
+                        GetType(ComSpreadPrintDialog).GetMethod("PrintSpread", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing)
+                    End Using
+                End Using
+
+                Assert.Equal({"preview", "Print", "print"}, seen.ToArray())
+                Assert.Equal(PrintOrientation.Landscape, sprPrint.ActiveSheet.PrintInfo.Orientation)
+                Assert.Equal(1, sprPrint.GetPrintPageCount(0))
+            Finally
+                ComShare.GL.clsGlobal.G_LOGINUSER = saved
+            End Try
+        End Using
+    End Sub
+
+    ''' <summary>観点名の縦書きの見出しが Mono でも描かれる(1 字ずつ縦に並び、セルの高さで折り返す)</summary>
+    <Fact>
+    Public Sub VerticalTextCell_DrawsItsTextTopDown()
+        Dim app = DirectCast(Activator.CreateInstance(GetType(Appearance), Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance, Nothing,
+                                                      {Color.White, Color.Black, New Font("メイリオ", 9), CellHorizontalAlignment.Center, CellVerticalAlignment.Center}, Nothing), Appearance)
+        Using bmp As New Bitmap(40, 120), g = Graphics.FromImage(bmp)
+            Dim cell As New ComVerticalTextCell
+            cell.PaintCell(g, New Rectangle(0, 0, 40, 120), app, "主体的に学習に取り組む態度", False, False, 1)
+            Dim ink = (From y In Enumerable.Range(0, 120) From x In Enumerable.Range(0, 40) Where bmp.GetPixel(x, y).GetBrightness() < 0.5 Select New Point(x, y)).ToList()
+            Assert.NotEmpty(ink)
+            ' 縦長に、セルいっぱいの高さまで
+            Assert.InRange(ink.Max(Function(p) p.Y) - ink.Min(Function(p) p.Y), 80, 120)
+            Assert.InRange(ink.Max(Function(p) p.X) - ink.Min(Function(p) p.X), 10, 39)
+        End Using
+    End Sub
+
 End Class

@@ -187,4 +187,44 @@ Public Class SidoYorokuTests
         End Using
     End Sub
 
+    ''' <summary>Mono のプレビュー(ToolBar)の印刷ボタンがプリンタの選択を出し、プレビューでない印刷を始める(印刷そのものは止める)</summary>
+    <Fact>
+    Public Sub Print1_PreviewPrintButton_AsksForThePrinterAndPrints()
+        ' 様式1の印刷はプレビューの前にプリンタの用紙を読むので、プリンタのない所では開けない
+        If Drawing.Printing.PrinterSettings.InstalledPrinters.Count = 0 Then Return
+        Using t As New TestDB
+            Dim n As Integer = School(t)
+            Dim L_JIDO As New LIST_D_JIDO
+            ComShare.clsUtil.GetJidoInfo(n, 3, "1", L_JIDO, Nothing)
+            Dim page As New PRJ_YorokuSakusei.EntityPage
+            page(0).ValueManager = New PRJ_YorokuSakusei.YorokuValueManager With {.Mode = PRJ_YorokuSakusei.YorokuValueManager.Enumモード.指導要録,
+                                                                                   .S_LINKITEM = PRJ_YorokuSakusei.YorokuGlobal.S_LINKITEM, .D_JIDO = L_JIDO(0)}
+            Dim seen As New List(Of String)
+            Using frm As New F_Print1 With {.L_JIDO = L_JIDO, .P_ENTITYPAGE = page}
+                ShowAndWait(frm)
+                Dim doc = DirectCast(GetType(F_Print1).GetProperty("PrintDocument1", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), Drawing.Printing.PrintDocument)
+                AddHandler doc.BeginPrint, Sub(s, e)
+                                               seen.Add(If(doc.PrintController.IsPreview, "preview", "print"))
+                                               e.Cancel = True
+                                           End Sub
+                Using timer As Timer = WhenShown(Sub(f)
+                                                     If TypeOf f Is PrintPreviewDialog Then
+                                                         Dim tb As ToolBar = f.Controls.OfType(Of ToolBar)().Single()
+                                                         f.BeginInvoke(New MethodInvoker(Sub()
+                                                                                             DirectCast(f, PrintPreviewDialog).PrintPreviewControl.Refresh()
+                                                                                             GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(tb, {New ToolBarButtonClickEventArgs(tb.Buttons(0))})
+                                                                                             f.Close()
+                                                                                         End Sub))
+                                                     Else
+                                                         seen.Add(f.Text)
+                                                         f.DialogResult = DialogResult.OK
+                                                     End If
+                                                 End Sub)
+                    Press(Find(Of Control)(frm, "btnPrint"))
+                End Using
+            End Using
+            Assert.Equal({"preview", "Print", "print"}, seen.ToArray())
+        End Using
+    End Sub
+
 End Class
