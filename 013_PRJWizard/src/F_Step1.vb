@@ -30,6 +30,12 @@ Public Class F_Step1
 
         Dim strYorokuName As String = String.Empty
         PRJ_YorokuSakusei.mdlInterface.SyoshikiTorikomi(GL.Path.P_DefaultSyoshiki, strYorokuName)
+        SaveSyoshikiMei(strYorokuName)
+
+    End Sub
+
+    ''' <summary>取り込んだ様式を使う様式として M_SYSTEM に保存する(自動の取り込みとフォルダからの取り込み)</summary>
+    Private Sub SaveSyoshikiMei(ByVal strYorokuName As String)
 
         ''指導要録名称をセットして更新する
         Dim cdb As New ComLib.DB.clsDB
@@ -84,19 +90,7 @@ Public Class F_Step1
             Else
 
                 PRJ_YorokuSakusei.mdlInterface.SyoshikiTorikomi(strSRC, strYorokuName)
-                GL.clsGlobal.G_M_SYSTEM.SyoshikiMei = strYorokuName
-                Dim cdb As New ComLib.DB.clsDB
-                cdb.Connect()
-                Try
-                    cdb.BeginTransaction()
-                    GL.clsGlobal.G_M_SYSTEM.Update(cdb)
-                    cdb.Commit()
-                Catch ex As Exception
-                    cdb.RollBack()
-                    Throw
-                Finally
-                    cdb.DisConnect(True)
-                End Try
+                SaveSyoshikiMei(strYorokuName)
 
                 lblMessage.Visible = True
                 picLoaded.Visible = True
