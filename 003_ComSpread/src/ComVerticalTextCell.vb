@@ -59,9 +59,14 @@ Public Class ComVerticalTextCell
                 ' libgdiplus draws vertical text as nothing: under Mono the characters are set one
                 ' per line in columns as high as the cell, right to left unless aligned left.
                 Dim t = value.ToString(), n = Math.Max(1, CInt(Math.Floor(r.Height / g.MeasureString(t, font).Height)))
-                Dim rtl = appearance.HorizontalAlignment <> FarPoint.Win.Spread.CellHorizontalAlignment.Left, cols = Enumerable.Range(0, (t.Length + n - 1) \ n)
+                Dim rtl = appearance.HorizontalAlignment <> FarPoint.Win.Spread.CellHorizontalAlignment.Left
+                ' Character i goes to line i Mod n of column i \ n; a later column stands left of it when rtl.
+                Dim lines(Math.Min(n, t.Length) - 1) As String
+                For i = 0 To t.Length - 1
+                    lines(i Mod n) = If(rtl, t(i) & lines(i Mod n), lines(i Mod n) & t(i))
+                Next
                 sf = New System.Drawing.StringFormat With {.Alignment = If(rtl, Drawing.StringAlignment.Far, Drawing.StringAlignment.Near)}
-                value = String.Join(vbLf, Enumerable.Range(0, Math.Min(n, t.Length)).Select(Function(i) String.Concat(If(rtl, cols.Reverse(), cols).Where(Function(c) c * n + i < t.Length).Select(Function(c) t(c * n + i)))))
+                value = String.Join(vbLf, lines)
             End If
 
             ' Measuring within r.Size makes sizeF the wrapped text block bounded by the cell,
