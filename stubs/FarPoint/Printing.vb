@@ -94,6 +94,14 @@ Namespace FarPoint.Win.Spread
                         pager = New PrintPager(Me, sheet)
                         page = 0
                     End Sub
+                AddHandler doc.QueryPageSettings,
+                    Sub(sender As Object, e As QueryPageSettingsEventArgs)
+                        ' Mono's preview shows the paper as given, whatever Landscape says: give it the page's shape.
+                        If Not toPrinter AndAlso e.PageSettings.Landscape AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+                            e.PageSettings.PaperSize = New PaperSize(e.PageSettings.PaperSize.PaperName, e.PageSettings.PaperSize.Height, e.PageSettings.PaperSize.Width)
+                            e.PageSettings.Landscape = False
+                        End If
+                    End Sub
                 AddHandler doc.PrintPage,
                     Sub(sender As Object, e As PrintPageEventArgs)
                         ' libgdiplus draws a Mono print job in points whatever the page unit, and clips in
