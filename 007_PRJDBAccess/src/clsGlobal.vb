@@ -25,7 +25,7 @@ Namespace Global.ComShare.GL
         Public G_Startup As System.Windows.Forms.Form = Nothing
         Public G_Waiting As System.Windows.Forms.Form = Nothing
         ''' <summary>評価の記号(カンマ区切り)</summary>
-        Public G_HyokaKigo As String = "A,B,C"
+        Public G_HyokaKigo As String = "A3,B2,C1"
         ''' <summary>評定の記号(カンマ区切り)</summary>
         Public G_HyoteiKigo As String = "3,2,1"
         ''' <summary>Excel の版(12 以上は .xlsx)</summary>

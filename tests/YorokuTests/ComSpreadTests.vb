@@ -120,7 +120,7 @@ Public Class ComSpreadTests
     End Sub
 
     <Fact>
-    Public Sub HyokaCellClick_CyclesABCAndBlank()
+    Public Sub HyokaCell_ClickCyclesABCAndBlank_AndTheKeysOfTheHintEnterTheirMarks()
         Using host As New Form
             Dim spr = NewSpread(host)
             spr.SetData(ListOf(Pupil(1, "山田", 2018, 4, 10)))
@@ -132,6 +132,15 @@ Public Class ComSpreadTests
                 seen.Add(spr.GetStringValue(2, "Yobi1"))
             Next
             Assert.Equal({"A", "B", "C", ""}, seen)
+            ' 学習の記録's hint 「A = 3 / B = 2 / C = 1」: 3, 2, 1 enter A, B, C; a key outside it is refused.
+            Dim onKeyPress = GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            seen.Clear()
+            For Each key As Char In "321B4D"
+                spr.SetActiveCell(2, "Yobi1")
+                onKeyPress.Invoke(spr.EditingControl, {New KeyPressEventArgs(key)})
+                seen.Add(spr.GetStringValue(2, "Yobi1"))
+            Next
+            Assert.Equal({"A", "B", "C", "B", "B", "B"}, seen)
         End Using
     End Sub
 
