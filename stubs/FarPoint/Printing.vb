@@ -79,6 +79,7 @@ Namespace FarPoint.Win.Spread
                 Dim pager As PrintPager = Nothing
                 Dim page = 0
                 Dim toPrinter = False
+                Dim onMono = Type.GetType("Mono.Runtime") IsNot Nothing
                 AddHandler doc.BeginPrint,
                     Sub(sender As Object, e As PrintEventArgs)
                         ' Mono leaves PrintAction unset, so the controller tells a print job from a preview.
@@ -97,7 +98,7 @@ Namespace FarPoint.Win.Spread
                 AddHandler doc.QueryPageSettings,
                     Sub(sender As Object, e As QueryPageSettingsEventArgs)
                         ' Mono's preview shows the paper as given, whatever Landscape says: give it the page's shape.
-                        If Not toPrinter AndAlso e.PageSettings.Landscape AndAlso Type.GetType("Mono.Runtime") IsNot Nothing Then
+                        If Not toPrinter AndAlso e.PageSettings.Landscape AndAlso onMono Then
                             e.PageSettings.PaperSize = New PaperSize(e.PageSettings.PaperSize.PaperName, e.PageSettings.PaperSize.Height, e.PageSettings.PaperSize.Width)
                             e.PageSettings.Landscape = False
                         End If
@@ -106,7 +107,7 @@ Namespace FarPoint.Win.Spread
                     Sub(sender As Object, e As PrintPageEventArgs)
                         ' libgdiplus draws a Mono print job in points whatever the page unit, and clips in
                         ' the page unit: there the page is drawn in points, scaled from 1/100 inch.
-                        Dim k = If(toPrinter AndAlso Type.GetType("Mono.Runtime") IsNot Nothing, 0.72F, 1.0F)
+                        Dim k = If(toPrinter AndAlso onMono, 0.72F, 1.0F)
                         e.Graphics.PageUnit = If(k < 1, GraphicsUnit.Point, GraphicsUnit.Display)
                         e.Graphics.ScaleTransform(k, k)
                         Dim ox = If(toPrinter, -e.PageSettings.HardMarginX, 0.0F)
