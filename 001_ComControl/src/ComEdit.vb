@@ -222,9 +222,13 @@ Public Class ComEdit
             Return mblnEnableFormExcel
         End Get
         Set(ByVal value As Boolean)
-            ' This setter always builds the editable menu, even when ReadOnly is True, so the
-            ' menu matches whichever of the two properties was set last.
+            ' While ReadOnly is True the copy-only menu is kept. Otherwise this setter builds
+            ' the editable menu.
             mblnEnableFormExcel = value
+            If MyBase.ReadOnly Then
+                Me.ReadOnly = True
+                Return
+            End If
             If Not CustomMenu Is Nothing Then
                 CustomMenu.Dispose()
             End If
