@@ -30,7 +30,15 @@ Public Class ComForm
         ' UnhandledExceptionイベントの処理メソッドを追加します
         AddHandler System.Threading.Thread.GetDomain.UnhandledException, AddressOf Application_UnhandledException
 
+        ' 破棄時に上記のイベント ハンドラを削除します
+        AddHandler Me.Disposed, AddressOf ComForm_Disposed
 
+
+    End Sub
+
+    Private Sub ComForm_Disposed(ByVal sender As Object, ByVal e As EventArgs)
+        RemoveHandler Application.ThreadException, AddressOf Application_ThreadException
+        RemoveHandler System.Threading.Thread.GetDomain.UnhandledException, AddressOf Application_UnhandledException
     End Sub
 
 #End Region
