@@ -48,7 +48,9 @@ Public Class ComUtility
                         End If
                     Next
                     '初期選択
-                    prmComboBox.SelectedIndex = 0
+                    If prmComboBox.Items.Count > 0 Then
+                        prmComboBox.SelectedIndex = 0
+                    End If
                 Else
                     prmComboBox.SelectedIndex = -1
                 End If
@@ -80,7 +82,9 @@ Public Class ComUtility
                 prmComboBox.Items.Add(New ComYorokuIntegerItem(cnt, "", strName))
             Next
             '初期選択
-            prmComboBox.SelectedIndex = 0
+            If prmComboBox.Items.Count > 0 Then
+                prmComboBox.SelectedIndex = 0
+            End If
         End If
     End Sub
 
