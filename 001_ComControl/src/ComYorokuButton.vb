@@ -381,16 +381,19 @@ Public Class ComYorokuButton
         End If
         ' Check buttons raise no Click here. They raise it from OnMouseDown, and only when going
         ' from unchecked to checked. A mouse press never unchecks.
-        If _CheckButton = False Then
-            ' MyBase.OnClick is called directly because OnClick is overridden to do nothing. That
-            ' leaves this method, OnMouseDown and OnKeyUp as the only places Click is raised.
-            _OnClickEvent = True
-            MyBase.OnClick(System.EventArgs.Empty)
+        Try
+            If _CheckButton = False Then
+                ' MyBase.OnClick is called directly because OnClick is overridden to do nothing. That
+                ' leaves this method, OnMouseDown and OnKeyUp as the only places Click is raised.
+                _OnClickEvent = True
+                MyBase.OnClick(System.EventArgs.Empty)
+            End If
+        Finally
             _OnClickEvent = False
-        End If
-        If Me.FindForm Is Nothing = False Then
-            Me.FindForm.Cursor = System.Windows.Forms.Cursors.Default
-        End If
+            If Me.FindForm Is Nothing = False Then
+                Me.FindForm.Cursor = System.Windows.Forms.Cursors.Default
+            End If
+        End Try
 
 
         'Enterキーを押下したときの遷移処理
@@ -445,8 +448,8 @@ Public Class ComYorokuButton
         ' With CausesValidation on, a press only counts once this button is the form's active
         ' control. If focus stayed elsewhere, for example because a Validating handler cancelled,
         ' no pressed image is shown. FindForm must not be Nothing on this path.
+        MyBase.OnMouseDown(e)
         If Me.CausesValidation = True Then
-            MyBase.OnMouseDown(e)
             If Me.FindForm.ActiveControl Is Me = False Then
                 _Hover = False
                 Exit Sub
@@ -574,6 +577,7 @@ Public Class ComYorokuButton
 
             ' The caption is drawn on this new Bitmap, not on the resource bitmap.
             _Image = New System.Drawing.Bitmap(bmp)
+            bmp.Dispose()
 
             If Not String.IsNullOrEmpty(_Caption) Then
                 '文字色を決定
@@ -601,8 +605,9 @@ Public Class ComYorokuButton
                             Dim rect As New System.Drawing.Rectangle( _
                                     0, _CaptionOffsetY, _Image.Width, _Image.Height - _CaptionOffsetY)
                             '描画する
-                            g.DrawString(_Caption, Me.Font, _
-                                New System.Drawing.SolidBrush(foreColor), rect, sf)
+                            Using br As New System.Drawing.SolidBrush(foreColor)
+                                g.DrawString(_Caption, Me.Font, br, rect, sf)
+                            End Using
                         Else
 
 
@@ -615,12 +620,14 @@ Public Class ComYorokuButton
                                 Dim rect As New System.Drawing.Rectangle( _
                                         0, PositionY, _Image.Width, HeightSize)
                                 '描画する
-                                g.DrawString(captionLine, Me.Font, _
-                                    New System.Drawing.SolidBrush(foreColor), rect, sf)
+                                Using br As New System.Drawing.SolidBrush(foreColor)
+                                    g.DrawString(captionLine, Me.Font, br, rect, sf)
+                                End Using
                                 PositionY += HeightSize + _CaptionOffsetY
                             Next
 
                         End If
+                        sf.Dispose()
                     End Using
 
                 ElseIf Me._CaptionX = 0 Then
@@ -637,7 +644,9 @@ Public Class ComYorokuButton
                                 If Math.Round(Width.Width) <= _MaximumCaptionSize Then
                                     Exit Do
                                 End If
-                                Font_ = New Font(Me.Font.FontFamily, Font_.SizeInPoints - 1, Font_.Style)
+                                Dim smaller As New Font(Me.Font.FontFamily, Font_.SizeInPoints - 1, Font_.Style)
+                                If Font_ IsNot Me.Font Then Font_.Dispose()
+                                Font_ = smaller
                             Loop
                         End If
 
@@ -647,7 +656,10 @@ Public Class ComYorokuButton
                         ' gives y=12.
                         Dim Ypos As Integer = Math.Round((_Image.Size.Height - HeightSize) / 2)
                         '描画する
-                        g.DrawString(_Caption, Font_, New System.Drawing.SolidBrush(foreColor), XPos, Ypos)
+                        Using br As New System.Drawing.SolidBrush(foreColor)
+                            g.DrawString(_Caption, Font_, br, XPos, Ypos)
+                        End Using
+                        If Font_ IsNot Me.Font Then Font_.Dispose()
                     End Using
 
                 Else
@@ -667,7 +679,9 @@ Public Class ComYorokuButton
                                 If Math.Round(Width.Width) <= _MaximumCaptionSize Then
                                     Exit Do
                                 End If
-                                Font_ = New Font(Me.Font.FontFamily, Font_.SizeInPoints - 1, Font_.Style)
+                                Dim smaller As New Font(Me.Font.FontFamily, Font_.SizeInPoints - 1, Font_.Style)
+                                If Font_ IsNot Me.Font Then Font_.Dispose()
+                                Font_ = smaller
                             Loop
                         End If
 
@@ -675,7 +689,10 @@ Public Class ComYorokuButton
                         Dim HeightSize As Integer = Math.Ceiling(Font_.GetHeight)
                         Dim Ypos As Integer = Math.Round((_Image.Size.Height - HeightSize) / 2)
                         '描画する
-                        g.DrawString(_Caption, Font_, New System.Drawing.SolidBrush(foreColor), XPos, Ypos)
+                        Using br As New System.Drawing.SolidBrush(foreColor)
+                            g.DrawString(_Caption, Font_, br, XPos, Ypos)
+                        End Using
+                        If Font_ IsNot Me.Font Then Font_.Dispose()
 
 
 
@@ -690,9 +707,13 @@ Public Class ComYorokuButton
             Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(_Image)
 
                 Dim Ypos As Integer = Math.Round((_Image.Size.Height - HeightSize) / 2)
-                g.FillRectangle(New System.Drawing.SolidBrush(Drawing.Color.Red), Me.ClientRectangle)
-                g.DrawString(_NormalImageName, Me.Font, New System.Drawing.SolidBrush(Drawing.Color.White), _
-                             CInt(_Image.Size.Height / 2), Ypos)
+                Using br As New System.Drawing.SolidBrush(Drawing.Color.Red)
+                    g.FillRectangle(br, Me.ClientRectangle)
+                End Using
+                Using br As New System.Drawing.SolidBrush(Drawing.Color.White)
+                    g.DrawString(_NormalImageName, Me.Font, br, _
+                                 CInt(_Image.Size.Height / 2), Ypos)
+                End Using
             End Using
         End If
 
