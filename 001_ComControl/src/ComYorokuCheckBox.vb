@@ -186,6 +186,8 @@ Public Class ComYorokuCheckBox
             Exit Sub
         End If
 
+        MyBase.OnClick(e)
+
         ' The control takes focus only when it causes validation, so the field being left is
         ' validated before the toggle.
         If Me.CausesValidation Then
@@ -216,9 +218,10 @@ Public Class ComYorokuCheckBox
         MyBase.OnKeyPress(e)
 
         If Char.IsControl(e.KeyChar) = False Then
-            If e.KeyChar = " " Then
+            If e.KeyChar = " " AndAlso Not (Me._RadioButton AndAlso Me._Checked) Then
                 ' Spaceキーが押された時にCheckedを切り替える
-                Checked = Not (Checked)
+                _Checked = Not (_Checked)
+                CreateImage()
                 RaiseEvent CheckedChanged(Me, System.EventArgs.Empty)
             End If
         End If
@@ -258,12 +261,16 @@ Public Class ComYorokuCheckBox
             ' The resource name is the box name plus "_on" or "_off". For example, "chk" loads
             ' "chk_on" while checked. Each resource is copied into a new Bitmap, which is disposed
             ' once it has been composed.
-            imgbox = New Bitmap(CType(My.Resources.ResourceManager.GetObject(imgtype, My.Resources.Culture), Bitmap))
+            Using res As Bitmap = CType(My.Resources.ResourceManager.GetObject(imgtype, My.Resources.Culture), Bitmap)
+                imgbox = New Bitmap(res)
+            End Using
         End If
 
         'テキストのイメージを読み込み
         If String.IsNullOrEmpty(_TextImageName) = False Then
-            imgtext = New Bitmap(CType(My.Resources.ResourceManager.GetObject(_TextImageName, My.Resources.Culture), Bitmap))
+            Using res As Bitmap = CType(My.Resources.ResourceManager.GetObject(_TextImageName, My.Resources.Culture), Bitmap)
+                imgtext = New Bitmap(res)
+            End Using
         End If
 
         ' The previous composed image is released before it is replaced.
@@ -328,9 +335,9 @@ Public Class ComYorokuCheckBox
         ' the original.
         If TypeOf val Is Integer Then
             If CType(val, Integer) = 1 Then
-                Me.Checked = True
+                Me._Checked = True
             Else
-                Me.Checked = False
+                Me._Checked = False
             End If
         End If
         ' IsModified compares against this baseline until the next SetData.
