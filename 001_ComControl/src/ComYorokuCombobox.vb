@@ -147,7 +147,7 @@ Public Class ComYorokuCombobox
                 ' Clearing the selection also empties the text box in text mode.
                 If _Editable Then TextValue = String.Empty
                 MakeImage()
-            ElseIf Value > 0 Or Value < _Items.Count Then
+            ElseIf Value >= 0 AndAlso Value < _Items.Count Then
                 _SelectedIndex = Value
                 If _Editable Then TextValue = CStr(SelectedValue)
                 MakeImage()
@@ -600,6 +600,7 @@ Public Class ComYorokuCombobox
 
         ' Each opening builds a fresh drop-down, so the previous one is disposed first.
         If _DropDown Is Nothing = False Then
+            _DropDown.Font.Dispose()
             _DropDown.Dispose()
         End If
 
@@ -701,16 +702,21 @@ Public Class ComYorokuCombobox
                 '枠線Path
                 Dim BorderPath As GraphicsPath = ComGraphics.GetControlPath(Me.ClientRectangle, _Radius, 0, False, False)
                 'まず縁をBorderColorで塗りつぶす
-                g.FillPath(New SolidBrush(GetBorderColor()), BorderPath)
-                'BorderPathの描画
-                g.DrawPath(New Pen(GetBorderColor(), 1), BorderPath)
+                Using BorderBrush As New SolidBrush(GetBorderColor()), BorderPen As New Pen(GetBorderColor(), 1)
+                    g.FillPath(BorderBrush, BorderPath)
+                    'BorderPathの描画
+                    g.DrawPath(BorderPen, BorderPath)
+                End Using
+                BorderPath.Dispose()
             End If
 
             'コントロール用Path
             Dim ControlPath As GraphicsPath = ComGraphics.GetControlPath(Me.ClientRectangle, _Radius, _BorderWidth, False, False)
             '次に内側をInnerColorで塗る
-            g.FillPath(New SolidBrush(GetBackColor()), ControlPath)
-            g.DrawPath(New Pen(GetBackColor(), 1), ControlPath)
+            Using InnerBrush As New SolidBrush(GetBackColor()), InnerPen As New Pen(GetBackColor(), 1)
+                g.FillPath(InnerBrush, ControlPath)
+                g.DrawPath(InnerPen, ControlPath)
+            End Using
 
             ' This is the text area width between the rounded ends. For example, a 150-pixel-wide
             ' control with Radius 4 gives 150 - 8 = 142.
@@ -728,7 +734,9 @@ Public Class ComYorokuCombobox
                     g.SetClip(ControlPath)
                     g.DrawImage(ArrowImage, LeftPos, TopPos)
                 End If
+                ArrowImage.Dispose()
             End If
+            ControlPath.Dispose()
 
             'テキストボックスが見えているときは消す
             _TextBox.BackColor = GetBackColor()
@@ -754,10 +762,13 @@ Public Class ComYorokuCombobox
                     Dim bmp As Bitmap = DirectCast(My.Resources.ResourceManager.GetObject(item.IconImage, My.Resources.Culture), Bitmap)
                     g.DrawImage(bmp, TextX, CInt((Me.ClientSize.Height / 2) - (bmp.Height / 2)))
                     TextX += bmp.Width + 2
+                    bmp.Dispose()
                 Else
                     ' This centres the text vertically. For example, height 32 and a font height
                     ' of 21 give CInt(16 - 10.5) = 6.
-                    g.DrawString(Me.SelectedItem.ToString(), Me.Font, New SolidBrush(Me.ForeColor), TextX, CInt((Me.ClientSize.Height / 2) - (FontBottom / 2)))
+                    Using TextBrush As New SolidBrush(Me.ForeColor)
+                        g.DrawString(Me.SelectedItem.ToString(), Me.Font, TextBrush, TextX, CInt((Me.ClientSize.Height / 2) - (FontBottom / 2)))
+                    End Using
                 End If
             End If
         End Using
@@ -830,9 +841,9 @@ Public Class ComYorokuCombobox
         If _Editable Then
             'テキスト表示
             ResizeTextBox()
-            _TextBox.Text = v.ToString()
+            _TextBox.Text = Convert.ToString(v)
             _TextBox.Visible = True
-            _OriginalValue = v.ToString()
+            _OriginalValue = Convert.ToString(v)
         Else
             Dim Found As Boolean = False
             'コンボボックスで値に一致する項目を選択
@@ -872,8 +883,8 @@ Public Class ComYorokuCombobox
         ' written as an empty string.
         If Prop.PropertyType Is GetType(System.Int32) Then
             If _Editable Then
-                'DBがIntでユーザ入力したTextをそのままセットするためエラーになる
-                DAT.GetType().InvokeMember(_DataProperty, System.Reflection.BindingFlags.SetProperty, Nothing, DAT, New Object() {_TextBox.Text})
+                'DBがIntのためユーザ入力したTextを数値に変換してセットする
+                DAT.GetType().InvokeMember(_DataProperty, System.Reflection.BindingFlags.SetProperty, Nothing, DAT, New Object() {CInt(_TextBox.Text)})
             Else
                 If Me.SelectedItem Is Nothing Then
                     DAT.GetType().InvokeMember(_DataProperty, System.Reflection.BindingFlags.SetProperty, Nothing, DAT, New Object() {-1})
@@ -1012,12 +1023,17 @@ Public Class ComYorokuCombobox
             End If
             ' The value is clamped into MinValue..MaxValue. For example, with the defaults
             ' 0..99999, "123456" becomes "99999".
-            If CInt(_TextBox.Text) < _MinValue Then
-                _TextBox.Text = _MinValue.ToString()
-            End If
-            If CInt(_TextBox.Text) > _MaxValue Then
-                _TextBox.Text = CStr(_MaxValue)
-            End If
+            Try
+                If CInt(_TextBox.Text) < _MinValue Then
+                    _TextBox.Text = _MinValue.ToString()
+                End If
+                If CInt(_TextBox.Text) > _MaxValue Then
+                    _TextBox.Text = CStr(_MaxValue)
+                End If
+            Catch ex As Exception When TypeOf ex Is InvalidCastException OrElse TypeOf ex Is OverflowException
+                e.Cancel = True
+                Exit Sub
+            End Try
         End If
         ' The event is raised only when text was typed into the box since it was last passed on.
         ' Mono validates every control when a form closes, the hidden box of a list-mode combo too.
