@@ -197,7 +197,9 @@ Public Class ComYorokuDropDown
         If Me.Items.Count > Me.DisplayItems Then
             _VisibleD = True    '下送り表示
         End If
-        Me.Region = New Region(GetPath())
+        Using regionPath = GetPath()
+            Me.Region = New Region(regionPath)
+        End Using
         DrawImage()             '描画
 
         If Not Under Then
@@ -306,16 +308,22 @@ Public Class ComYorokuDropDown
             If BorderWidth = 0 Then
                 ' Without a border the whole bitmap is filled, and the Region set in ShowDropDown
                 ' trims the corners.
-                g.FillRectangle(New SolidBrush(Me.BackColor), New Rectangle(0, 0, Me.Size.Width, Me.Size.Height))
+                Using brFill As New SolidBrush(Me.BackColor)
+                    g.FillRectangle(brFill, New Rectangle(0, 0, Me.Size.Width, Me.Size.Height))
+                End Using
             Else
                 ' Paints the whole shape in BorderColor, then paints the path built with
                 ' BorderWidth in BackColor over it, leaving the border showing around the edge.
                 Dim pathBorder As GraphicsPath = ComGraphics.GetControlPath(rec, Radius, 0, False, False)
                 Dim path As GraphicsPath = ComGraphics.GetControlPath(rec, Radius, BorderWidth, False, False)
-                g.FillPath(New SolidBrush(BorderColor), pathBorder)
-                g.DrawPath(New Pen(BorderColor, 1), pathBorder)
-                g.FillPath(New SolidBrush(Me.BackColor), path)
-                g.DrawPath(New Pen(Me.BackColor, 1), path)
+                Using brBorder As New SolidBrush(BorderColor), penBorder As New Pen(BorderColor, 1), brBack As New SolidBrush(Me.BackColor), penBack As New Pen(Me.BackColor, 1)
+                    g.FillPath(brBorder, pathBorder)
+                    g.DrawPath(penBorder, pathBorder)
+                    g.FillPath(brBack, path)
+                    g.DrawPath(penBack, path)
+                End Using
+                pathBorder.Dispose()
+                path.Dispose()
             End If
 
             Dim itemHeight = CInt(Math.Ceiling(Font.GetHeight))                     'アイテムの高さ
@@ -337,7 +345,9 @@ Public Class ComYorokuDropDown
                     bg = ItemBackColor
                 End If
 
-                g.FillRectangle(New SolidBrush(bg), backRec)                '背景描画
+                Using brBg As New SolidBrush(bg)
+                    g.FillRectangle(brBg, backRec)                '背景描画
+                End Using
 
                 '文字列をピクセル単位で描画(表示領域をオーバーしているかで判別)
                 _PosY.Add(cntHeight)
@@ -353,9 +363,12 @@ Public Class ComYorokuDropDown
                 '文字描画
                 Dim txt = Items(i).ToString
                 If Not String.IsNullOrEmpty(txt) Then
-                    g.DrawString(Items(i).ToString, Font, New SolidBrush(ForeColor), DrawX, cntHeight + 2)
+                    Using brText As New SolidBrush(ForeColor)
+                        g.DrawString(Items(i).ToString, Font, brText, DrawX, cntHeight + 2)
+                    End Using
                 End If
                 g.ResetClip()
+                path.Dispose()
 
                 '描画座標を進める
                 cntHeight += itemHeight + (2 * C_FrameSize) + C_Interval
