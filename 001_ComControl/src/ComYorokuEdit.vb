@@ -405,8 +405,9 @@ Public Class ComYorokuEdit
         ImageName = _ImageName.Replace("nml", "active")
       End If
 
-      Dim b As Bitmap = My.Resources.ResourceManager.GetObject(ImageName, My.Resources.Culture)
-      _Image = New Bitmap(b)
+      Using b As Bitmap = My.Resources.ResourceManager.GetObject(ImageName, My.Resources.Culture)
+        _Image = New Bitmap(b)
+      End Using
     Else
       '描画元カスタムコントロールの外形を作成
       Dim gp As Drawing2D.GraphicsPath = ComGraphics.GetControlPath(Me.ClientRectangle, _Radius, 0, False, False)
@@ -423,12 +424,18 @@ Public Class ComYorokuEdit
         g.FillRectangle(Brushes.Black, Me.ClientRectangle)
 
         '指定した色で塗りつぶす
-        g.FillPath(New SolidBrush(GetBorderColor), gp)
-        g.DrawPath(New Pen(GetBorderColor, 1), gp)
-        g.FillPath(New SolidBrush(GetBackColor), gp2)
-        g.DrawPath(New Pen(GetBackColor, 1), gp2)
+        Using br As New SolidBrush(GetBorderColor), pn As New Pen(GetBorderColor, 1)
+          g.FillPath(br, gp)
+          g.DrawPath(pn, gp)
+        End Using
+        Using br As New SolidBrush(GetBackColor), pn As New Pen(GetBackColor, 1)
+          g.FillPath(br, gp2)
+          g.DrawPath(pn, gp2)
+        End Using
 
       End Using
+      gp.Dispose()
+      gp2.Dispose()
 
       '黒背景部分を透過色にする
       _Image.MakeTransparent(Color.Black)
@@ -454,7 +461,9 @@ Public Class ComYorokuEdit
         ' This centres the text vertically. For example, an image height of 24 and a text height
         ' of 12 give Y 6.
         drawY = (_Image.Size.Height - TextH) / 2
-        g.DrawString(_Caption, Me.Font, New SolidBrush(Me.ForeColor), DrawX, drawY)
+        Using br As New SolidBrush(Me.ForeColor)
+          g.DrawString(_Caption, Me.Font, br, DrawX, drawY)
+        End Using
       End Using
     End If
 
@@ -611,10 +620,13 @@ Public Class ComYorokuEdit
       If Not String.IsNullOrEmpty(_TextBox.Text) Then
         ' On leaving the field, out-of-range numbers are clamped to the nearest limit. For
         ' example, with MinValue 10, "5" becomes "10".
-        If CInt(_TextBox.Text) < _MinValue Then
+        Dim NumValue As Integer
+        If Not Integer.TryParse(_TextBox.Text, NumValue) Then NumValue = Integer.MaxValue
+        If NumValue < _MinValue Then
           _TextBox.Text = _MinValue.ToString
+          NumValue = _MinValue
         End If
-        If CInt(_TextBox.Text) > _MaxValue Then
+        If NumValue > _MaxValue Then
           _TextBox.Text = _MaxValue.ToString
         End If
       End If
@@ -625,7 +637,7 @@ Public Class ComYorokuEdit
     If String.IsNullOrEmpty(_DataProperty) Then Exit Sub
 
     Dim value As Object = DAT.GetType().InvokeMember(_DataProperty, BindingFlags.GetProperty, Nothing, DAT, Nothing)
-    Dim strValue As String = value.ToString
+    Dim strValue As String = If(value Is Nothing, String.Empty, value.ToString)
 
     ' An Integer value of -1 means "no value" and is shown as an empty box. SaveData writes -1
     ' back when the box is empty, so the two round-trip.
