@@ -228,7 +228,7 @@ Public Class ComYorokuForm
 
         ' A minimized form has a zero-size client area, and a Bitmap of width 0 throws
         ' ArgumentException.
-        If Me.WindowState = FormWindowState.Minimized Then
+        If Me.WindowState = FormWindowState.Minimized OrElse Me.DesignMode = True Then
             Exit Sub
         End If
 
@@ -256,12 +256,17 @@ Public Class ComYorokuForm
         Dim fNoDraw As Boolean = False
 
         ' Sized to the client area. For example, a 1264 x 701 client gives a 1264 x 701 bitmap.
+        If Not Me._Image Is Nothing Then
+            Me._Image.Dispose()
+        End If
         Me._Image = New Drawing.Bitmap(Me.ClientRectangle.Width, Me.ClientRectangle.Height)
 
         Using g As Drawing.Graphics = Drawing.Graphics.FromImage(Me._Image)
 
             'フォーム全体を背景色で塗りつぶす
-            g.FillRectangle(New Drawing.SolidBrush(Me.BackColor), Me.ClientRectangle)
+            Using br As New Drawing.SolidBrush(Me.BackColor)
+                g.FillRectangle(br, Me.ClientRectangle)
+            End Using
 
             Dim cnt As Integer
             ' Index 0 is the front of the z-order. Going from the last index draws the back-most
