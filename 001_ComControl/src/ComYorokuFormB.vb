@@ -54,7 +54,7 @@ Public Class ComYorokuFormB
     ''' <summary>
     ''' ログアウトボタンの表示/非表示の設定とその取得
     ''' </summary>
-    <System.ComponentModel.DefaultValue(False)>
+    <System.ComponentModel.DefaultValue(True)>
     Public Property ログアウトボタン() As Boolean
         Get
             Return _LogoutButton
@@ -68,7 +68,7 @@ Public Class ComYorokuFormB
     ''' <summary>
     ''' メニューに戻るボタンの表示/非表示の設定とその取得
     ''' </summary>
-    <System.ComponentModel.DefaultValue(False)>
+    <System.ComponentModel.DefaultValue(True)>
     Public Property メニューに戻る() As Boolean
         Get
             Return _MenuReturn
@@ -82,7 +82,7 @@ Public Class ComYorokuFormB
     ''' <summary>
     ''' 保存ボタンの表示/非表示の設定とその取得
     ''' </summary>
-    <System.ComponentModel.DefaultValue(False)>
+    <System.ComponentModel.DefaultValue(True)>
     Public Property 保存ボタン() As Boolean
         Get
             Return _SaveButton
@@ -96,7 +96,7 @@ Public Class ComYorokuFormB
     ''' <summary>
     ''' キャンセルボタンの表示/非表示の設定とその取得
     ''' </summary>
-    <System.ComponentModel.DefaultValue(False)>
+    <System.ComponentModel.DefaultValue(True)>
     Public Property キャンセルボタン() As Boolean
         Get
             Return _CancelButton
