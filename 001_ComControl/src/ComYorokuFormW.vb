@@ -429,6 +429,7 @@ Public Class ComYorokuFormW
             Else
                 btnStop.Visible = False
                 メニューに戻る = True
+                btnPrev.Visible = False
 
             End If
 
