@@ -34,9 +34,15 @@ Public Class ComYorokuIntegerItem
                 Return True
             End If
         Else
-            If CInt(obj) = CInt(Value) Then
-                Return True
-            End If
+            Try
+                If CInt(obj) = CInt(Value) Then
+                    Return True
+                End If
+            Catch ex As InvalidCastException
+                Return False
+            Catch ex As OverflowException
+                Return False
+            End Try
         End If
         Return False
     End Function
