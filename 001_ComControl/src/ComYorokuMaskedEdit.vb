@@ -325,6 +325,7 @@ Public Class ComYorokuMaskedEdit
             End If
             Dim img As Bitmap = CType(My.Resources.ResourceManager.GetObject(tmpName, My.Resources.Culture), Bitmap)
             _Image = New Bitmap(img)
+            img.Dispose()
         Else
             Dim frame As Drawing2D.GraphicsPath = ComGraphics.GetControlPath(Me.ClientRectangle, _Radius, 0, False, False)
             Dim background As Drawing2D.GraphicsPath = ComGraphics.GetControlPath(Me.ClientRectangle, _Radius, _BorderSize, False, False)
@@ -336,15 +337,21 @@ Public Class ComYorokuMaskedEdit
                 ' The border colour fills the whole frame, and the inner path, inset by
                 ' _BorderSize, is painted over it, leaving a ring. Black is made transparent
                 ' afterwards, so pure black border or back colours would vanish too.
-                g.FillPath(New SolidBrush(GetBorderColor), frame)
-                g.DrawPath(New Pen(GetBorderColor, 1), frame)
+                Using borderBrush As New SolidBrush(GetBorderColor), borderPen As New Pen(GetBorderColor, 1)
+                    g.FillPath(borderBrush, frame)
+                    g.DrawPath(borderPen, frame)
+                End Using
                 '内側を塗る
-                g.FillPath(New SolidBrush(GetBackColor), background)
-                g.DrawPath(New Pen(GetBackColor, 1), background)
+                Using backBrush As New SolidBrush(GetBackColor), backPen As New Pen(GetBackColor, 1)
+                    g.FillPath(backBrush, background)
+                    g.DrawPath(backPen, background)
+                End Using
             Finally
                 If g Is Nothing = False Then
                     g.Dispose()
                 End If
+                frame.Dispose()
+                background.Dispose()
             End Try
 
             '不要な背景部分を透過にする
@@ -368,7 +375,9 @@ Public Class ComYorokuMaskedEdit
             Dim tg As Graphics = Graphics.FromImage(_Image)
             Try
                 Dim imageY As Integer = CInt((_Image.Size.Height - fontHeight) / 2.0)
-                tg.DrawString(_Caption, Font, New SolidBrush(ForeColor), imageX, imageY)
+                Using captionBrush As New SolidBrush(ForeColor)
+                    tg.DrawString(_Caption, Font, captionBrush, imageX, imageY)
+                End Using
             Finally
                 If tg Is Nothing = False Then
                     tg.Dispose()
@@ -463,7 +472,7 @@ Public Class ComYorokuMaskedEdit
         If String.IsNullOrEmpty(_DataProperty) Then Exit Sub
         Dim w As Object = DAT.GetType().InvokeMember(_DataProperty, System.Reflection.BindingFlags.GetProperty, Nothing, DAT, Nothing)
         'コントロールにセット
-        Dim tmpValue As String = w.ToString()
+        Dim tmpValue As String = If(w Is Nothing, String.Empty, w.ToString())
 
         If TypeOf w Is Integer Then
             If DirectCast(w, Integer) = -1 Then
