@@ -42,7 +42,7 @@ Public Class ComYorokuMessageC
         ' Cancel is centered, with No to its left and Yes to its right, 10 px apart. At width 544
         ' this gives Cancel 195, No 31 and Yes 359.
         btnCancel.Location = New Point(center - btnCancel.Width / 2, y)
-        btnNo.Location = New Point(center - btnCancel.Width / 2 - 10 - btnYes.Width, y)
+        btnNo.Location = New Point(center - btnCancel.Width / 2 - 10 - btnNo.Width, y)
         btnYes.Location = New Point(center + btnCancel.Width / 2 + 10, y)
     End Sub
 
