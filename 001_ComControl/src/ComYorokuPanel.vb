@@ -84,8 +84,12 @@ Public Class ComYorokuPanel
 
             '内側を塗る
             Dim background As Drawing2D.GraphicsPath = ComGraphics.GetControlPath(New Rectangle(0, 0, _Image.Width, _Image.Height), _Radius * 2, 0, False, False)
-            g.FillPath(New SolidBrush(_FillColor), background)
-            g.DrawPath(New Pen(_FillColor, 1), background)
+            Using fillBrush As New SolidBrush(_FillColor)
+                g.FillPath(fillBrush, background)
+            End Using
+            Using edgePen As New Pen(_FillColor, 1)
+                g.DrawPath(edgePen, background)
+            End Using
 
         Finally
             If g Is Nothing = False Then
