@@ -399,6 +399,8 @@ Public Class ComYorokuPicture
 
                 End Using
 
+                path.Dispose()
+
             Else
                 ' With no frame, the photo itself becomes the drawing image. It is copied first
                 ' because imgBmp is disposed just below.
@@ -426,7 +428,9 @@ Public Class ComYorokuPicture
                         Dim intX As Integer = CInt(Me.Size.Width / 2 - sizeF.Width / 2) + _DisplayPositionX
                         Dim intY As Integer = CInt(Me.Size.Height / 2 - fnt.GetHeight() / 2) + _DisplayPositionY
 
-                        g.DrawString(_Caption, fnt, New SolidBrush(_CaptionColor), intX, intY)
+                        Using brs As SolidBrush = New SolidBrush(_CaptionColor)
+                            g.DrawString(_Caption, fnt, brs, intX, intY)
+                        End Using
 
                     End Using
 
@@ -453,6 +457,10 @@ Public Class ComYorokuPicture
         If Me.FindForm IsNot Nothing AndAlso
            Me.FindForm.WindowState = FormWindowState.Minimized Then
             ' While the form is minimized nothing is rebuilt, and the previous _FullImage is kept.
+            Return
+        End If
+
+        If _Image Is Nothing Then
             Return
         End If
 
@@ -949,7 +957,7 @@ Public Class ComYorokuPictureEx
                 Dim intPositionX_Right As Integer = Me.ClientSize.Width - imgUpperRight.Width
                 Dim intPositionY_Bottom As Integer = Me.ClientSize.Height - imgBtmLeft.Height
                 Dim intWidth_Mid As Integer = Me.ClientSize.Width - imgUpperLeft.Width - imgUpperRight.Width
-                Dim intHeight_Mid As Integer = Me.ClientSize.Height - imgUpperLeft.Height - imgUpperRight.Height
+                Dim intHeight_Mid As Integer = Me.ClientSize.Height - imgUpperLeft.Height - imgBtmLeft.Height
                 Dim intHeight_Bottom As Integer = Me.ClientSize.Height - imgUpperLeft.Height - imgBtmLeft.Height
 
                 '** ボタン上部 左
@@ -959,8 +967,13 @@ Public Class ComYorokuPictureEx
                 imgGraphic.DrawImage(imgUpperRight, intPositionX_Right, 0)
                 TilingX(imgGraphic, imgUpperLeft.Width, 0, intWidth_Mid, imgUpperMid)
                 TilingY(imgGraphic, 0, imgUpperLeft.Height, intHeight_Mid, imgMidLeft)
-                TilingX(imgGraphic, imgUpperLeft.Width, imgUpperLeft.Height, intWidth_Mid, imgMidMid)
-                TilingY(imgGraphic, imgUpperLeft.Width, imgUpperLeft.Height, intHeight_Mid, imgMidMid)
+                imgGraphic.SetClip(New Rectangle(imgUpperLeft.Width, imgUpperLeft.Height, intWidth_Mid, intHeight_Mid))
+                Dim intMidX As Integer = imgUpperLeft.Width
+                Do While intMidX < intPositionX_Right
+                    TilingY(imgGraphic, intMidX, imgUpperLeft.Height, intHeight_Mid, imgMidMid)
+                    intMidX = intMidX + imgMidMid.Width
+                Loop
+                imgGraphic.ResetClip()
                 TilingY(imgGraphic, intPositionX_Right, imgUpperLeft.Height, intHeight_Mid, imgMidRight)
 
                 imgGraphic.DrawImage(imgBtmLeft, 0, intPositionY_Bottom)
