@@ -162,7 +162,8 @@ Public Class ComYorokuSubFormBase
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
 
         If _Image Is Nothing Then
-            Exit Sub
+            CreateImage()
+            If _Image Is Nothing Then Exit Sub
         End If
 
         ' AutoScrollPosition is zero or negative, so the image scrolls with the content.
@@ -170,6 +171,7 @@ Public Class ComYorokuSubFormBase
     End Sub
 
     Protected Overrides Sub OnSizeChanged(ByVal e As System.EventArgs)
+        MyBase.OnSizeChanged(e)
         If _ImageUpdateMode = False Then Exit Sub
 
         ' The old bitmap is disposed before it is replaced at the new client size.
@@ -183,6 +185,7 @@ Public Class ComYorokuSubFormBase
     End Sub
 
     Protected Overrides Sub OnFontChanged(ByVal e As System.EventArgs)
+        MyBase.OnFontChanged(e)
         CreateImage()
     End Sub
 
@@ -203,8 +206,8 @@ Public Class ComYorokuSubFormBase
         '描画に使ったメモリを開放する
         If _Image IsNot Nothing Then
             _Image.Dispose()
-            ' Clearing the field makes any later OnPaint exit instead of drawing a disposed
-            ' bitmap.
+            ' Clearing the field makes any later OnPaint or CreateImage build a new bitmap
+            ' instead of using a disposed one.
             _Image = Nothing
         End If
         GC.Collect()
@@ -279,10 +282,11 @@ Public Class ComYorokuSubFormBase
     End Property
 
     Protected Sub CreateImage()
-        ' CreateImage paints into _Image, so _Image must already exist. The constructor creates it
-        ' before calling here, and OnSizeChanged replaces it first. While ImageUpdateMode is
-        ' False, nothing is redrawn.
+        ' CreateImage paints into _Image, creating it at the client size if it is missing. The
+        ' constructor creates it before calling here, and OnSizeChanged replaces it first. While
+        ' ImageUpdateMode is False, nothing is redrawn.
         If _ImageUpdateMode = False Then Exit Sub
+        If _Image Is Nothing Then _Image = New Bitmap(Me.ClientSize.Width, Me.ClientSize.Height)
 
         Dim txtColor As Color = Color.FromArgb(82, 164, 126)
         Using gr As Graphics = Graphics.FromImage(_Image)
@@ -291,13 +295,18 @@ Public Class ComYorokuSubFormBase
                 ' outline, so those corner pixels show through. The fills are layered: white
                 ' outline, green title, grey body inset by BorderWidth, leaving a white ring of
                 ' BorderWidth.
-                .FillRectangle(New SolidBrush(Me.TransparencyKey), Me.ClientRectangle)
-                Dim path As Drawing2D.GraphicsPath = GetFormPath()
-                .FillPath(New SolidBrush(Color.White), path)
-                Dim p2 As Drawing2D.GraphicsPath = GetTitlePath()
-                .FillPath(New SolidBrush(Color.FromArgb(82, 164, 126)), p2)
-                Dim p As Drawing2D.GraphicsPath = GetBasePath()
-                .FillPath(New SolidBrush(Color.FromArgb(231, 236, 230)), p)
+                Using keyBrush As New SolidBrush(Me.TransparencyKey)
+                    .FillRectangle(keyBrush, Me.ClientRectangle)
+                End Using
+                Using path As Drawing2D.GraphicsPath = GetFormPath(), b1 As New SolidBrush(Color.White)
+                    .FillPath(b1, path)
+                End Using
+                Using p2 As Drawing2D.GraphicsPath = GetTitlePath(), b2 As New SolidBrush(Color.FromArgb(82, 164, 126))
+                    .FillPath(b2, p2)
+                End Using
+                Using p As Drawing2D.GraphicsPath = GetBasePath(), b3 As New SolidBrush(Color.FromArgb(231, 236, 230))
+                    .FillPath(b3, p)
+                End Using
 
                 Dim y As Integer = _BorderWidth
                 Dim Height As Integer = _TitleHeight
@@ -311,6 +320,7 @@ Public Class ComYorokuSubFormBase
                         ' The title text starts after the icon. Example: a 32 pixel wide icon puts
                         ' the text at x=62. Without an icon it starts at BorderWidth.
                         S = iconBitmap.Width + 30
+                        iconBitmap.Dispose()
                     End If
                 End If
 
@@ -327,11 +337,14 @@ Public Class ComYorokuSubFormBase
                     sf.Alignment = StringAlignment.Center
                     sf.LineAlignment = StringAlignment.Center
                 End If
-                If _TitlePosition = 0 Then
-                    .DrawString("　" & _TitleSring, New Font("メイリオ", 18.0!, FontStyle.Bold), New SolidBrush(_TitleForeColor), Title_rc, sf)
-                Else
-                    .DrawString(_TitleSring, New Font("メイリオ", 18.0!, FontStyle.Bold), New SolidBrush(_TitleForeColor), Title_rc, sf)
-                End If
+                Using titleFont As New Font("メイリオ", 18.0!, FontStyle.Bold), titleBrush As New SolidBrush(_TitleForeColor)
+                    If _TitlePosition = 0 Then
+                        .DrawString("　" & _TitleSring, titleFont, titleBrush, Title_rc, sf)
+                    Else
+                        .DrawString(_TitleSring, titleFont, titleBrush, Title_rc, sf)
+                    End If
+                End Using
+                sf.Dispose()
 
             End With
         End Using
