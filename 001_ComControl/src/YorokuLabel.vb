@@ -97,7 +97,9 @@ Public Class ComYorokuLabelEx
         Dim lines() As String = _TextString.Split("@"c)
         For Each line As String In lines '分割された文字列を1つずつ取り出す
             '文字列を描画する
-            e.Graphics.DrawString(line, Font, New SolidBrush(ForeColor), 0, totalHeight)
+            Using b As New SolidBrush(ForeColor)
+                e.Graphics.DrawString(line, Font, b, 0, totalHeight)
+            End Using
             totalHeight = totalHeight + fontHeight
         Next
     End Sub
