@@ -59,11 +59,14 @@ Public Class ComYorokuRadioButton
             e.Graphics.DrawImage(bmpButton, x, y)
             ' The text starts 4 pixels to the right of the image.
             x += bmpButton.Width + 4
+            bmpButton.Dispose()
         End If
 
         If Not String.IsNullOrEmpty(Me.Text) Then
             y = CInt(((Me.Size.Height - Me.Font.GetHeight) / 2))
-            e.Graphics.DrawString(MyBase.Text, Me.Font, New SolidBrush(Me.ForeColor), x, y)
+            Using textBrush As New SolidBrush(Me.ForeColor)
+                e.Graphics.DrawString(MyBase.Text, Me.Font, textBrush, x, y)
+            End Using
         End If
 
     End Sub
@@ -151,7 +154,13 @@ Public Class ComYorokuStringItem
     Public Overrides Function Equals(obj As Object) As Boolean
         ' Only the raw Value is compared, so Prefix and Suffix are ignored and a plain string
         ' equal to Value also matches.
-        If obj.ToString = MyBase.Value.ToString Then
+        Dim strOther As String
+        If TypeOf obj Is ComYorokuStringItem Then
+            strOther = Convert.ToString(DirectCast(obj, ComYorokuStringItem).Value)
+        Else
+            strOther = obj.ToString
+        End If
+        If strOther = MyBase.Value.ToString Then
             Return True
         Else
             Return False
