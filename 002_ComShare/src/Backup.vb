@@ -59,6 +59,7 @@ Public Class Backup
                 Return
             End If
         Catch ex As Exception
+        Finally
             DB.DisConnect(True)
         End Try
 
@@ -222,6 +223,7 @@ Public Class Backup
             Throw
         Finally
             DBName.DisConnect(True)
+            DB.DisConnect(True)
         End Try
 
         Return True
