@@ -20,7 +20,9 @@ Public Class ComImageCellType
 
         ' The background is always filled, so a value other than "1", or Nothing, leaves the cell
         ' blank.
-        g.FillRectangle(New SolidBrush(appearance.BackColor), r)
+        Using backBrush As New SolidBrush(appearance.BackColor)
+            g.FillRectangle(backBrush, r)
+        End Using
 
         If (value Is Nothing OrElse Not value.ToString.Equals("1")) Then Exit Sub
 
