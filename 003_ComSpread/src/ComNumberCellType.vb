@@ -77,7 +77,10 @@ Public Class ComNumberCellType
         ' The rectangle is divided by zoomFactor so that after scaling it covers r again. For
         ' example, at zoom 2, left 100 becomes 50 and is drawn at 100.
         g.ScaleTransform(zoomFactor, zoomFactor)
-        g.DrawString(value.ToString(), appearance.Font, New System.Drawing.SolidBrush(appearance.ForeColor), New Rectangle((CInt(r.Left / zoomFactor)), CInt(r.Top / zoomFactor), CInt(r.Width / zoomFactor), CInt(r.Height / zoomFactor)), stFormat)
+        Using foreBrush As New System.Drawing.SolidBrush(appearance.ForeColor)
+            g.DrawString(value.ToString(), appearance.Font, foreBrush, New Rectangle((CInt(r.Left / zoomFactor)), CInt(r.Top / zoomFactor), CInt(r.Width / zoomFactor), CInt(r.Height / zoomFactor)), stFormat)
+        End Using
+        stFormat.Dispose()
 
         ' This clears every transform on g, not only the scaling added above.
         g.ResetTransform()
