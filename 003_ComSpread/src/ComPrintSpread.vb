@@ -3,8 +3,8 @@ Imports FarPoint.Win.Spread.CellType
 Imports FarPoint.Win
 
 ''' <summary>
-''' Print copy of a ComSpread. Copy column c is filled from source column c+1, so source column 0
-''' never appears.
+''' Print copy of a ComSpread. Copy columns are filled from source columns 1 onwards, skipping image
+''' columns, so source column 0 never appears.
 ''' </summary>
 Public Class ComPrintSpread
     Inherits FpSpread
@@ -28,6 +28,7 @@ Public Class ComPrintSpread
         Dim objCellTypeTextIK As ComTextCellType
         Dim objCellTypeTextM As ComTextCellType
         Dim intFlg As Integer
+        Dim intSrcCol As Integer
 
         '基本設定
         If intHeight = -1 Then intHeight = 24 '高さに指定が無ければ、24とする
@@ -108,31 +109,33 @@ Public Class ComPrintSpread
             ActiveSheet.Rows(intRow).VerticalAlignment = prmSpread.ActiveSheet.Rows(intRow).VerticalAlignment
 
             '列ループ
+            intSrcCol = 0
             For intCol = 0 To ActiveSheet.ColumnCount - 1
                 '列がイメージ型なら飛ばす
-                If TypeOf prmSpread.ActiveSheet.Cells(intRow, intCol + 1).CellType Is ComImageCellType Then
-                    ' Skipping does not shift later columns, so this copy cell keeps no type,
-                    ' value or span.
-                    Continue For
-                End If
+                intSrcCol += 1
+                Do While TypeOf prmSpread.ActiveSheet.Cells(prmSpread.ActiveSheet.FrozenRowCount, intSrcCol).CellType Is ComImageCellType
+                    ' Image columns are skipped by the same test as the count, so later columns
+                    ' shift left.
+                    intSrcCol += 1
+                Loop
 
                 '幅決定
                 intWidth = _ColumnList(intCol).PrintWidth
 
                 ' A PrintWidth of -1 means 80% of the source width, e.g. 100 gives 80. _ColumnList
                 ' is indexed by the copy column.
-                If intWidth = -1 Then intWidth = CInt(prmSpread.ActiveSheet.Columns(intCol + 1).Width * 0.8)
+                If intWidth = -1 Then intWidth = CInt(prmSpread.ActiveSheet.Columns(intSrcCol).Width * 0.8)
 
                 '配置
                 If intRow >= ActiveSheet.FrozenRowCount Then
-                    ActiveSheet.Cells(intRow, intCol).HorizontalAlignment = prmSpread.ActiveSheet.Cells(intRow, intCol + 1).HorizontalAlignment
-                    ActiveSheet.Cells(intRow, intCol).VerticalAlignment = prmSpread.ActiveSheet.Cells(intRow, intCol + 1).VerticalAlignment
+                    ActiveSheet.Cells(intRow, intCol).HorizontalAlignment = prmSpread.ActiveSheet.Cells(intRow, intSrcCol).HorizontalAlignment
+                    ActiveSheet.Cells(intRow, intCol).VerticalAlignment = prmSpread.ActiveSheet.Cells(intRow, intSrcCol).VerticalAlignment
                 End If
 
                 ActiveSheet.Columns(intCol).Width = intWidth
 
                 ' Combo cells are printed as wrapping text so that long entries break into lines.
-                If TypeOf prmSpread.ActiveSheet.Cells(intRow, intCol + 1).CellType Is ComComboBoxCellType Then
+                If TypeOf prmSpread.ActiveSheet.Cells(intRow, intSrcCol).CellType Is ComComboBoxCellType Then
                     '連想型に関しては改行を有効にしてセルタイプを設定
 
                     objCellTypeText = New ComTextCellType
@@ -141,29 +144,29 @@ Public Class ComPrintSpread
                     objCellTypeText.Print = True
 
                     ActiveSheet.Cells(intRow, intCol).CellType = objCellTypeText
-                    ActiveSheet.Cells(intRow, intCol).Value = prmSpread.ActiveSheet.Cells(intRow, intCol + 1).Value
+                    ActiveSheet.Cells(intRow, intCol).Value = prmSpread.ActiveSheet.Cells(intRow, intSrcCol).Value
 
-                ElseIf TypeOf prmSpread.ActiveSheet.Cells(intRow, intCol + 1).CellType Is ComCheckBoxCellType Then
+                ElseIf TypeOf prmSpread.ActiveSheet.Cells(intRow, intSrcCol).CellType Is ComCheckBoxCellType Then
                     objCellTypeCheckBox = New FarPoint.Win.Spread.CellType.CheckBoxCellType()
 
                     ActiveSheet.Cells(intRow, intCol).CellType = objCellTypeCheckBox
                     ActiveSheet.Cells(intRow, intCol).HorizontalAlignment = CellHorizontalAlignment.Center
                     ActiveSheet.Cells(intRow, intCol).VerticalAlignment = CellVerticalAlignment.Center
-                    ActiveSheet.Cells(intRow, intCol).Value = prmSpread.ActiveSheet.Cells(intRow, intCol + 1).Value
+                    ActiveSheet.Cells(intRow, intCol).Value = prmSpread.ActiveSheet.Cells(intRow, intSrcCol).Value
 
-                ElseIf TypeOf prmSpread.ActiveSheet.Cells(intRow, intCol + 1).CellType Is ComVerticalTextCell Then
+                ElseIf TypeOf prmSpread.ActiveSheet.Cells(intRow, intSrcCol).CellType Is ComVerticalTextCell Then
                     '縦書きのテキストタイプが設定されていれば、縦書きを設定する
-                    ActiveSheet.Cells(intRow, intCol).CellType = prmSpread.ActiveSheet.Cells(intRow, intCol + 1).CellType
-                    ActiveSheet.Cells(intRow, intCol).Value = prmSpread.ActiveSheet.Cells(intRow, intCol + 1).Value
+                    ActiveSheet.Cells(intRow, intCol).CellType = prmSpread.ActiveSheet.Cells(intRow, intSrcCol).CellType
+                    ActiveSheet.Cells(intRow, intCol).Value = prmSpread.ActiveSheet.Cells(intRow, intSrcCol).Value
                 Else
 
                     ' Other types are assigned as they are. Text types are then replaced by a
                     ' wrapping type without scroll bars, taking only Multiline from the source.
-                    ActiveSheet.Cells(intRow, intCol).CellType = prmSpread.ActiveSheet.Cells(intRow, intCol + 1).CellType
-                    If TypeOf prmSpread.ActiveSheet.Cells(intRow, intCol + 1).CellType Is ComTextCellType Then
+                    ActiveSheet.Cells(intRow, intCol).CellType = prmSpread.ActiveSheet.Cells(intRow, intSrcCol).CellType
+                    If TypeOf prmSpread.ActiveSheet.Cells(intRow, intSrcCol).CellType Is ComTextCellType Then
 
                         objCellTypeTextM = New ComTextCellType
-                        objCellTypeTextIK = CType(prmSpread.ActiveSheet.Cells(intRow, intCol + 1).CellType, ComTextCellType)
+                        objCellTypeTextIK = CType(prmSpread.ActiveSheet.Cells(intRow, intSrcCol).CellType, ComTextCellType)
 
                         objCellTypeTextM.Multiline = objCellTypeTextIK.Multiline
                         objCellTypeTextM.WordWrap = True
@@ -171,11 +174,11 @@ Public Class ComPrintSpread
 
                         ActiveSheet.Cells(intRow, intCol).CellType = objCellTypeTextM
                     End If
-                    ActiveSheet.Cells(intRow, intCol).Value = prmSpread.ActiveSheet.Cells(intRow, intCol + 1).Value
+                    ActiveSheet.Cells(intRow, intCol).Value = prmSpread.ActiveSheet.Cells(intRow, intSrcCol).Value
                 End If
 
-                ActiveSheet.Cells(intRow, intCol).RowSpan = prmSpread.ActiveSheet.Cells(intRow, intCol + 1).RowSpan
-                ActiveSheet.Cells(intRow, intCol).ColumnSpan = prmSpread.ActiveSheet.Cells(intRow, intCol + 1).ColumnSpan
+                ActiveSheet.Cells(intRow, intCol).RowSpan = prmSpread.ActiveSheet.Cells(intRow, intSrcCol).RowSpan
+                ActiveSheet.Cells(intRow, intCol).ColumnSpan = prmSpread.ActiveSheet.Cells(intRow, intSrcCol).ColumnSpan
                 ' Padding is 2 on each side, which matches the 4-pixel allowance in GetTextSize.
                 ActiveSheet.Cells(intRow, intCol).CellPadding = New CellPadding(2, 2, 2, 2)
 
