@@ -394,7 +394,7 @@ Public Class ComSpread
                 Dim text As String = e.EditingControl.Text
                 Dim col As Integer = CType(e.EditingControl, GeneralEditor).SelectionStart
 
-                Do While ComShare.clsUtil.LenB(text) > cellType.MaxLength
+                Do While cellType.MaxLength <> 0 AndAlso col > 0 AndAlso ComShare.clsUtil.LenB(text) > cellType.MaxLength
                     text = text.Remove(col - 1, 1)
                     col = col - 1
                 Loop
@@ -663,6 +663,7 @@ Public Class ComSpread
     ''' </summary>
     Protected Overrides Sub OnSelectionChanged(ByVal e As FarPoint.Win.Spread.SelectionChangedEventArgs)
         If ActiveSheet.SelectionUnit <> SelectionUnit.Row Then
+            MyBase.OnSelectionChanged(e)
             Return
         End If
 
@@ -670,6 +671,7 @@ Public Class ComSpread
 
         Dim Selections() As CellRange = ActiveSheet.GetSelections
         If Selections(0).RowCount = 0 Then
+            MyBase.OnSelectionChanged(e)
             Return
         End If
         ActiveSheet.Rows(Selections(0).Row).BackColor = ActiveSheet.SelectionBackColor
@@ -758,6 +760,7 @@ Public Class ComSpread
                             ' stops the paste at this cell and makes it active.
                             If e2.Cancel Then
                                 SetActiveCell(intStartRow, intCurCol)
+                                _ExcelPaste = False
                                 Return
                             End If
 
@@ -1197,7 +1200,7 @@ Public Class ComSpread
     ''' </summary>
     Public Sub Redraw()
         For i As Integer = ActiveSheet.FrozenRowCount To ActiveSheet.RowCount - 1
-            SetData(i, ActiveSheet.Rows(i).Tag)
+            If ActiveSheet.Rows(i).Tag IsNot Nothing Then SetData(i, ActiveSheet.Rows(i).Tag)
             SetBackColor(i)
         Next
     End Sub
@@ -1287,7 +1290,7 @@ Public Class ComSpread
 
                     Dim pi As System.Reflection.PropertyInfo = objTag.GetType.GetProperty(ColumnList(i).PropertyName)
 
-                    If pi.CanWrite Then
+                    If pi IsNot Nothing AndAlso pi.CanWrite Then
 
                         Dim pi1 As System.Reflection.PropertyInfo = objTag.GetType.GetProperty("Modified")
 
@@ -1991,7 +1994,7 @@ Public Class ComSpread
     Public Function GetSelectedRowData() As Object
         ' Only the top row of the first selection is used.
         Dim Selections() As CellRange = ActiveSheet.GetSelections
-        If Selections(0).RowCount = 0 Then
+        If Selections.Length = 0 OrElse Selections(0).RowCount = 0 Then
             Return Nothing
         End If
         Return ActiveSheet.Rows(Selections(0).Row).Tag
@@ -2352,7 +2355,7 @@ Public Class ComSpread
             For j As Integer = i - 1 To ActiveSheet.FrozenRowCount Step -1
                 If IsEmptyLine(j) Then Continue For
 
-                If ActiveSheet.Cells(i, intCol + 1).Value.ToString = ActiveSheet.Cells(j, intCol + 1).Value.ToString Then
+                If Convert.ToString(ActiveSheet.Cells(i, intCol + 1).Value) = Convert.ToString(ActiveSheet.Cells(j, intCol + 1).Value) Then
                     If String.IsNullOrEmpty(strName) Then
                         strName = Me.ColumnList(intCol).Title
                     End If
