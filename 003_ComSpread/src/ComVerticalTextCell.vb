@@ -43,8 +43,9 @@ Public Class ComVerticalTextCell
         Dim sf As New System.Drawing.StringFormat
         sf.FormatFlags = Drawing.StringFormatFlags.DirectionVertical
 
-        If Not (appearance.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left) Then
-            ' Every alignment other than Left also sets right-to-left, so vertical lines are
+        If Not (appearance.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left OrElse
+                appearance.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.General) Then
+            ' Every alignment other than Left and General also sets right-to-left, so vertical lines are
             ' laid out from the right edge of the layout rectangle.
             sf.FormatFlags = sf.FormatFlags Or Drawing.StringFormatFlags.DirectionRightToLeft
         End If
@@ -57,14 +58,16 @@ Public Class ComVerticalTextCell
 
             If Type.GetType("Mono.Runtime") IsNot Nothing Then
                 ' libgdiplus draws vertical text as nothing: under Mono the characters are set one
-                ' per line in columns as high as the cell, right to left unless aligned left.
+                ' per line in columns as high as the cell, right to left unless aligned left or general.
                 Dim t = value.ToString(), n = Math.Max(1, CInt(Math.Floor(r.Height / g.MeasureString(t, font).Height)))
-                Dim rtl = appearance.HorizontalAlignment <> FarPoint.Win.Spread.CellHorizontalAlignment.Left
+                Dim rtl = Not (appearance.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left OrElse
+                               appearance.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.General)
                 ' Character i goes to line i Mod n of column i \ n; a later column stands left of it when rtl.
                 Dim lines(Math.Min(n, t.Length) - 1) As String
                 For i = 0 To t.Length - 1
                     lines(i Mod n) = If(rtl, t(i) & lines(i Mod n), lines(i Mod n) & t(i))
                 Next
+                sf.Dispose()
                 sf = New System.Drawing.StringFormat With {.Alignment = If(rtl, Drawing.StringAlignment.Far, Drawing.StringAlignment.Near)}
                 value = String.Join(vbLf, lines)
             End If
@@ -103,7 +106,9 @@ Public Class ComVerticalTextCell
                              New System.Drawing.RectangleF(r.Location.X + V_, r.Location.Y, r.Width - H_, r.Height),
                              sf)
             End Using
+            font.Dispose()
         End If
+        sf.Dispose()
 
 
     End Sub
