@@ -149,6 +149,7 @@ Public Class clsDB
         Finally
             ' The connection field is always cleared, so IsConnected returns False after CheckDB
             ' whatever the result.
+            If Not _CNSL Is Nothing Then _CNSL.Dispose()
             _CNSL = Nothing
         End Try
 
@@ -407,13 +408,22 @@ Public Class clsDB
 
         Using Table As DataTable = Me.Fill(sbSql.ToString)
 
-            If Table.Rows.Count > 0 Then Return True
+            If Table.Rows.Count > 0 Then Return IsCE() OrElse HasColumn(strTable, strColumn)
 
         End Using
 
         Return False
     End Function
 
+
+    Private Function HasColumn(ByVal strTable As String, ByVal strColumn As String) As Boolean
+        Using Info As DataTable = Me.Fill("SELECT name FROM pragma_table_info(@p0)", strTable)
+            For Each dr As DataRow In Info.Rows
+                If String.Equals(dr("name").ToString(), strColumn, StringComparison.OrdinalIgnoreCase) Then Return True
+            Next
+        End Using
+        Return False
+    End Function
 
     ''' <summary>
     ''' DBを排他してロックする
@@ -437,7 +447,7 @@ Public Class clsDB
             Try
                 _LockFile = New FileStream(lockFilePath, FileMode.OpenOrCreate, FileAccess.Write, FileShare.None)
                 Exit Do
-            Catch ex As Exception
+            Catch ex As IOException When (System.Runtime.InteropServices.Marshal.GetHRForException(ex) And &HFFFF) = 32
                 System.Threading.Thread.Sleep(100)
             End Try
         Loop
@@ -504,6 +514,7 @@ Public Class clsDB
 
         Catch ex As Exception
             ' Failures are reported only through the return value; nothing is thrown.
+            cnsl.Dispose()
             blnRtn = False
         End Try
         Return blnRtn
@@ -630,8 +641,9 @@ Public Class clsDB
         Using dtTable As DataTable = prmSrcDB.Fill(sb.ToString())
 
             For Each dr As DataRow In dtTable.Rows
+                If prmCreateTable AndAlso dr.Item("TABLE_NAME").ToString.StartsWith("sqlite_", StringComparison.OrdinalIgnoreCase) Then Continue For
                 If prmCreateTable Then
-                    ' In create mode every source table is created in the destination. Otherwise
+                    ' In create mode every source table except SQLite's internal ones is created in the destination. Otherwise
                     ' each destination table is emptied before its rows are copied.
                     Dim sql As String = GetCreateTableSql(prmSrcDB, prmDstDB, dr.Item("TABLE_NAME").ToString)
 
@@ -756,8 +768,14 @@ Public Class clsDB
                         ' stored as NULL in the destination.
                         If String.IsNullOrEmpty(dr(i).ToString()) Then
                             sbSql.Append("Null")
+                        ElseIf TypeOf dr(i) Is Byte() Then
+                            sbSql.Append("X'" & BitConverter.ToString(DirectCast(dr(i), Byte())).Replace("-", "") & "'")
+                        ElseIf TypeOf dr(i) Is Boolean Then
+                            sbSql.Append(If(CBool(dr(i)), "1", "0"))
+                        ElseIf TypeOf dr(i) Is DateTime Then
+                            sbSql.Append("'" & CDate(dr(i)).ToString("yyyy-MM-dd HH:mm:ss.FFFFFFF", System.Globalization.CultureInfo.InvariantCulture) & "'")
                         Else
-                            ' Every value is written as a quoted text literal. For example, a row
+                            ' Every other value is written as a quoted text literal. For example, a row
                             ' (1, O'Neil, DBNull) becomes VALUES ('1','O''Neil',Null), and the
                             ' destination column's type affinity decides the stored type.
                             sbSql.Append("'" & dr(i).ToString().Replace("'", "''") & "'")
@@ -799,6 +817,7 @@ Public Class clsDB
             objDB.DisConnect()
         Catch ex As Exception
             ' Failures are reported only as False.
+            objDB.DisConnect()
             blnRtn = False
         End Try
 
