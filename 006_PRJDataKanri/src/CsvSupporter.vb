@@ -46,7 +46,7 @@ Public Class CsvSupporter
                     End If
                 End If
                 If intIdx <> 0 Then writer.Write(","c)
-                writer.Write("""" & str & """")
+                writer.Write("""" & str.Replace("""", """""") & """")
             Next
             writer.Write(vbCrLf)
         Next
