@@ -379,7 +379,7 @@ Public Class LIST_D_SIDO ' 指導要録
             .AppendLine(" WHERE")
             Dim Sql As New SqlSupporter
             ' When blnSotugyo is set, intId, intGakunen and strKumi are ignored. Only years
-            ' before intNendo in grade 6 are read.
+            ' before intNendo in the final grade are read.
             If Not blnSotugyo Then
                 ' A value of -1 for the id or the year skips that filter. A grade of 0 or less
                 ' skips the grade filter.
@@ -401,7 +401,11 @@ Public Class LIST_D_SIDO ' 指導要録
             Else
                 .AppendLine("   A.intNendo < " & intNendo.ToString)
                 .AppendLine(" AND")
-                .AppendLine("   A.bytNen = 6")
+                If clsGlobal.G_MaxGakunen = 6 Then
+                    .AppendLine("   A.bytNen = 6")
+                Else
+                    .AppendLine("   A.bytNen = 3")
+                End If
             End If
             ' This order makes the list follow each class by attendance number.
             .AppendLine(" ORDER BY")
