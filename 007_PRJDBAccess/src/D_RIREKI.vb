@@ -67,7 +67,7 @@ Public Class D_RIREKI
                 ss.Add("strKumi", Me.Kumi)
                 ss.Add("intSyuseki", Me.Syuseki)
 
-                DB.Execute(ss.InsertSql("D_SIDO"))
+                If Me.DelFlag <> 1 Then DB.Execute(ss.InsertSql("D_SIDO"))
 
             Else 'SIDOレコードがあればupdate
 
