@@ -1274,10 +1274,10 @@ ReadOnly Property intSyuseki() As Integer
             c.Add("intJnichi", Me.Jnichi)
             c.Add("intKibiki", Me.Kibiki)
             c.Add("intKessekiNisu", Me.KessekiNisu)
-            ' The stored attendance count is computed straight from the three raw fields
-            ' rather than read from SyusekiNisu. For example, Jnichi 200, Kibiki 5 and
+            ' The stored attendance count is read from SyusekiNisu, so a field of -1 counts
+            ' as 0. For example, Jnichi 200, Kibiki 5 and
             ' KessekiNisu 3 store 192.
-            c.Add("intSyusekiNisu", Me.Jnichi - Me.Kibiki - Me.KessekiNisu)
+            c.Add("intSyusekiNisu", Me.SyusekiNisu)
             c.Add("strBikon", Me.Bikon)
 
             c.Add("strYobi1", Me.Yobi1)
