@@ -257,7 +257,7 @@ Public Class LIST_D_KYOUDAI
         .AppendLine("   lngIdJido = " + data.Id.ToString())
       End With
       Using dtNendo As DataTable = DB.Fill(sbQuery.ToString())
-        If 0 < dtNendo.Rows.Count Then
+        If 0 < dtNendo.Rows.Count AndAlso Not IsDBNull(dtNendo.Rows(0).Item("MinNendo")) Then
           For Each dr As DataRow In dtNendo.Rows
             ' An earliest year before intNendo means graduated, and this is checked first.
             ' Otherwise a latest year after intNendo means not yet enrolled. With intNendo 10,
