@@ -70,7 +70,7 @@ Public Class LIST_JD_IMPORT
 
         For Each J_JdImp As JD_IMPORT In Me
 
-            Dim L_Exist As Boolean = False
+            Dim L_Exist As Boolean = String.IsNullOrEmpty(J_JdImp.Chiku.ToString)
             For Each JChiku As String In L_List
                 If String.IsNullOrEmpty(J_JdImp.Chiku.ToString) OrElse J_JdImp.Chiku.ToString = JChiku Then
                     '地区コードが空、またはリストに既に存在する場合
@@ -99,7 +99,7 @@ Public Class LIST_JD_IMPORT
         Dim L_Exist As Boolean = False
         For Each J_JdImp As JD_IMPORT In Me
 
-            L_Exist = False
+            L_Exist = String.IsNullOrEmpty(J_JdImp.Renraku1.ToString)
             For Each strRenraku As String In L_List
                 If String.IsNullOrEmpty(J_JdImp.Renraku1.ToString) OrElse J_JdImp.Renraku1.ToString = strRenraku Then
                     '連絡者１が空、またはリストに既に存在する場合
@@ -114,7 +114,7 @@ Public Class LIST_JD_IMPORT
 
             ' One flag serves both contacts, so it is reset here. This check also sees a
             ' contact 1 just added from the same row.
-            L_Exist = False
+            L_Exist = String.IsNullOrEmpty(J_JdImp.Renraku2.ToString)
             For Each strRenraku As String In L_List
                 If String.IsNullOrEmpty(J_JdImp.Renraku2.ToString) OrElse J_JdImp.Renraku2.ToString = strRenraku Then
                     '連絡者２が空、またはリストに既に存在する場合
