@@ -53,6 +53,8 @@ Public Class LIST_JD_SYUSSEKI_S
                     .Jiko = gfncNullDefInt(rowTmp.Item("Jiko").ToString)
                     .Chikoku = gfncNullDefInt(rowTmp.Item("Chikoku").ToString)
                     .Soutai = gfncNullDefInt(rowTmp.Item("Soutai").ToString)
+                    .YouSyuseki = gfncNullDefInt(rowTmp.Item("YouSyuseki").ToString)
+                    .Syuseki = gfncNullDefInt(rowTmp.Item("Syuseki").ToString)
                 End With
 
                 Me.Add(objTmp)
@@ -96,6 +98,8 @@ Public Class LIST_JD_SYUSSEKI_S
                 .AppendLine("     ,B.Jiko")
                 .AppendLine("     ,B.Chikoku")
                 .AppendLine("     ,B.Soutai")
+                .AppendLine("     ,B.YouSyuseki")
+                .AppendLine("     ,B.Syuseki")
                 .AppendLine(" FROM ")
                 .AppendLine("     D_JIDO_CLASS A ")
                 .AppendLine(" INNER JOIN ")
