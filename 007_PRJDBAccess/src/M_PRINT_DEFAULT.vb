@@ -393,9 +393,9 @@ Public Class M_PRINT_DEFAULT
                 End If
             End If
 
-            ' S15 is not checked for empty. Only the two literal strings switch this filter off,
-            ' so an empty S15, which is the default, keeps only pupils whose PostNumber is empty.
-            If Not (S15 = "   -    " OrElse S15 = "   -") AndAlso DJIDO.PostNumber <> S15 Then
+            ' An empty S15, which is the default, or either of the two literal strings switches
+            ' this filter off.
+            If Not (String.IsNullOrEmpty(S15) OrElse S15 = "   -    " OrElse S15 = "   -") AndAlso DJIDO.PostNumber <> S15 Then
                 If L_D_SIDO Is Nothing = False Then
                     L_D_SIDO.RemoveData(DJIDO.Id)
                 End If
