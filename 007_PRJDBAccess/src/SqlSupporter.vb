@@ -1,4 +1,5 @@
 Imports System.Data.SqlClient
+Imports System.Globalization
 Imports System.Text
 
 
@@ -47,7 +48,11 @@ Public Class SqlSupporter
                .Append(",")
             End If
 
-            If TypeOf (_ColumnInfo(ii).Value) Is String Then
+            If _ColumnInfo(ii).Value Is Nothing OrElse TypeOf (_ColumnInfo(ii).Value) Is DBNull Then
+               .Append("NULL")
+            ElseIf TypeOf (_ColumnInfo(ii).Value) Is Date Then
+               .Append("'" & CDate(_ColumnInfo(ii).Value).ToString("yyyy-MM-dd'T'HH:mm:ss.fff", CultureInfo.InvariantCulture) & "'")
+            ElseIf TypeOf (_ColumnInfo(ii).Value) Is String Then
                .Append("'" & _ColumnInfo(ii).Value.ToString.Replace("'", "''") & "'")
             Else
                .Append(_ColumnInfo(ii).Value.ToString)
@@ -70,7 +75,11 @@ Public Class SqlSupporter
             End If
             .Append(_ColumnInfo(ii).ColumnName)
             .Append(" = ")
-            If TypeOf (_ColumnInfo(ii).Value) Is String Then
+            If _ColumnInfo(ii).Value Is Nothing OrElse TypeOf (_ColumnInfo(ii).Value) Is DBNull Then
+               .Append("NULL")
+            ElseIf TypeOf (_ColumnInfo(ii).Value) Is Date Then
+               .Append("'" & CDate(_ColumnInfo(ii).Value).ToString("yyyy-MM-dd'T'HH:mm:ss.fff", CultureInfo.InvariantCulture) & "'")
+            ElseIf TypeOf (_ColumnInfo(ii).Value) Is String Then
                .Append("'" & _ColumnInfo(ii).Value.ToString.Replace("'", "''") & "'")
             Else
                .Append(_ColumnInfo(ii).Value.ToString)
