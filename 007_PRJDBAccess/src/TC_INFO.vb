@@ -130,6 +130,7 @@ Public Class TC_INFO
                     F3 = gfncNullDefInt(.Item("F3").ToString())
                     T3 = gfncNullDefInt(.Item("T3").ToString())
                     Gakisei = gfncNullDefInt(.Item("Gakisei").ToString())
+                    ModFlg = 0
 
                 End With
             End Using
