@@ -172,6 +172,7 @@ Partial Public Class F_JidoKihon
         '入学フラグがOFFの場合、学年を入力不能にする
         If Me.P_D_JIDO.HennyuFlag <> 1 Then
             Me.cmbNyugakuGakunen.Enabled = False
+            Me.edtHennyuRiyu.Enabled = False
         End If
 
         '転入フラグがOFFの場合、一部を入力不能にする
