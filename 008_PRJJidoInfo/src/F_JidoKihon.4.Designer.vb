@@ -221,7 +221,7 @@ Partial Class F_JidoKihon
         Me.cmbTennyuGakunen.Margin = New System.Windows.Forms.Padding(6)
         Me.cmbTennyuGakunen.MaxLength = 32767
         Me.cmbTennyuGakunen.Name = "cmbTennyuGakunen"
-        Me.cmbTennyuGakunen.NextControl = Me.edtTensyutuAddress
+        Me.cmbTennyuGakunen.NextControl = Me.edtTennyuGako
         Me.cmbTennyuGakunen.SelectedIndex = -1
         Me.cmbTennyuGakunen.SelectedItem = Nothing
         Me.cmbTennyuGakunen.SelectedValue = Nothing
