@@ -39,6 +39,9 @@ Partial Public Class F_JidoKihon
             '履歴の保存
             L_D_RIREKI.Update(db)
 
+            Dim newRenraku1 As PRJ_DBAccess.D_RENRAKU = Nothing
+            Dim newRenraku2 As PRJ_DBAccess.D_RENRAKU = Nothing
+            Dim newSingaku As PRJ_DBAccess.D_SINGAKU = Nothing
             If Not String.IsNullOrEmpty(D_JIDO.Renraku1) Then
                 If L_D_RENRAKU.FindData(D_JIDO.Renraku1) Is Nothing Then
                     Dim D_RENRAKU As New PRJ_DBAccess.D_RENRAKU
@@ -47,19 +50,20 @@ Partial Public Class F_JidoKihon
                     D_RENRAKU.Orderby = L_D_RENRAKU.Count + 1
                     D_RENRAKU.Renraku = D_JIDO.Renraku1
                     D_RENRAKU.Update(db)
-                    ' The new entry goes into L_D_RENRAKU right after it is stored, so the
-                    ' Renraku2 check below finds it. If both contacts are the same text, only one
+                    ' The new entry goes into L_D_RENRAKU after Commit. The Renraku2 check below
+                    ' also compares with it. If both contacts are the same text, only one
                     ' entry is added.
-                    L_D_RENRAKU.Add(D_RENRAKU)
+                    newRenraku1 = D_RENRAKU
                 End If
             End If
             If Not String.IsNullOrEmpty(D_JIDO.Renraku2) Then
-                If L_D_RENRAKU.FindData(D_JIDO.Renraku2) Is Nothing Then
+                If L_D_RENRAKU.FindData(D_JIDO.Renraku2) Is Nothing AndAlso _
+                        (newRenraku1 Is Nothing OrElse D_JIDO.Renraku2 <> newRenraku1.Renraku) Then
                     Dim D_RENRAKU As New PRJ_DBAccess.D_RENRAKU
-                    D_RENRAKU.Orderby = L_D_RENRAKU.Count + 1
+                    D_RENRAKU.Orderby = L_D_RENRAKU.Count + 1 + If(newRenraku1 Is Nothing, 0, 1)
                     D_RENRAKU.Renraku = D_JIDO.Renraku2
                     D_RENRAKU.Update(db)
-                    L_D_RENRAKU.Add(D_RENRAKU)
+                    newRenraku2 = D_RENRAKU
                 End If
             End If
 
@@ -71,11 +75,20 @@ Partial Public Class F_JidoKihon
                     D_SINGAKU.Singaku = D_JIDO.SingakuGako
                     D_SINGAKU.SingakuAdrs = D_JIDO.SingakuAddress
                     D_SINGAKU.Update(db)
-                    L_D_SINGAKU.Add(D_SINGAKU)
+                    newSingaku = D_SINGAKU
                 End If
             End If
 
             db.Commit()
+            If newRenraku1 IsNot Nothing Then
+                L_D_RENRAKU.Add(newRenraku1)
+            End If
+            If newRenraku2 IsNot Nothing Then
+                L_D_RENRAKU.Add(newRenraku2)
+            End If
+            If newSingaku IsNot Nothing Then
+                L_D_SINGAKU.Add(newSingaku)
+            End If
             ' The pupil joins L_D_JIDO only after Commit, so a rolled-back insert never shows in
             ' the list.
             If isInsert Then
