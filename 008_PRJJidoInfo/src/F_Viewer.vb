@@ -136,7 +136,7 @@ Public Class F_Viewer
                 rpt = Nothing
             End If
 
-            If toolStripSeparator1No IsNot Nothing Then
+            If toolStripSeparator1No IsNot Nothing AndAlso toolStripSeparator1No.Owner Is Nothing Then
                 toolStripSeparator1No.Dispose()
                 toolStripSeparator1No = Nothing
             End If
