@@ -54,7 +54,10 @@ Public Class JidoInfoSpread
 
     Protected Overrides Sub OnLeaveCell(e As FarPoint.Win.Spread.LeaveCellEventArgs)
         ' Frozen rows are skipped.
-        If e.Row < Me.ActiveSheet.FrozenRowCount Then Return
+        If e.Row < Me.ActiveSheet.FrozenRowCount Then
+            MyBase.OnLeaveCell(e)
+            Return
+        End If
 
         If e.Column >= 1 Then
             '学年にあわせた修正可能範囲をセット
@@ -70,7 +73,10 @@ Public Class JidoInfoSpread
         Dim intRow As Integer = Me.ActiveSheet.ActiveRowIndex
         Dim intCol As Integer = Me.ActiveSheet.ActiveColumnIndex
 
-        If intRow < Me.ActiveSheet.FrozenRowCount Then Return
+        If intRow < Me.ActiveSheet.FrozenRowCount Then
+            MyBase.OnValidating(e)
+            Return
+        End If
 
         If intCol >= 1 Then
             '学年にあわせた修正可能範囲をセット
