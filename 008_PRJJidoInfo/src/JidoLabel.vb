@@ -29,14 +29,14 @@ Public Class JidoLabel
     ''' <summary>描画処理</summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         ' The base OnPaint is not called, so only what is drawn here appears.
-        Dim sf As System.Drawing.StringFormat = New System.Drawing.StringFormat()
+        Using sf As System.Drawing.StringFormat = New System.Drawing.StringFormat(), foreBrush As New System.Drawing.SolidBrush(Me.ForeColor), starBrush As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(235, 105, 100))
         '文字の配置を指定
         sf.Alignment = System.Drawing.StringAlignment.Near
         sf.LineAlignment = System.Drawing.StringAlignment.Center
 
         e.Graphics.DrawString(Me._TextString,
                               Me.Font,
-                              New System.Drawing.SolidBrush(Me.ForeColor),
+                              foreBrush,
                               Me.ClientRectangle,
                               sf)
         If (星印) Then
@@ -50,10 +50,11 @@ Public Class JidoLabel
 
             e.Graphics.DrawString("＊",
                                   Me.Font,
-                                  New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(235, 105, 100)),
+                                  starBrush,
                                   rect,
                                   sf)
         End If
+        End Using
     End Sub
 
 End Class
