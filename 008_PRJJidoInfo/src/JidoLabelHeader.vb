@@ -7,14 +7,16 @@ Public Class JidoLabelHeader
     ''' <summary>描画処理</summary>
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         ' Text must contain "＊". If it does not, IndexOf returns -1 and Substring(0, -1) throws.
-        Dim sf As System.Drawing.StringFormat = New System.Drawing.StringFormat()
+        Using sf As System.Drawing.StringFormat = New System.Drawing.StringFormat(),
+              foreBrush As New System.Drawing.SolidBrush(Me.ForeColor),
+              starBrush As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(235, 105, 100))
         '文字の配置を指定
         sf.Alignment = System.Drawing.StringAlignment.Near
         sf.LineAlignment = System.Drawing.StringAlignment.Center
         Dim positionStar As Integer = Me.Text.IndexOf("＊")
         e.Graphics.DrawString(Me.Text.Substring(0, positionStar),
                               Me.Font,
-                              New System.Drawing.SolidBrush(Me.ForeColor),
+                              foreBrush,
                               Me.ClientRectangle,
                               sf)
         Dim rect As System.Drawing.Rectangle
@@ -27,7 +29,7 @@ Public Class JidoLabelHeader
 
         e.Graphics.DrawString("＊",
                               Me.Font,
-                              New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(235, 105, 100)),
+                              starBrush,
                               rect,
                               sf)
 
@@ -38,8 +40,9 @@ Public Class JidoLabelHeader
         ' coloured.
         e.Graphics.DrawString(Me.Text.Substring(positionStar + 1),
                               Me.Font,
-                              New System.Drawing.SolidBrush(Me.ForeColor),
+                              foreBrush,
                               rect2,
                               sf)
+        End Using
     End Sub
 End Class
