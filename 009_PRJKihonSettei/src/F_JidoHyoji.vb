@@ -144,6 +144,9 @@ Public Class F_JidoHyoji
         ' Connect sits outside the Try, so a failed connect reaches neither RollBack nor
         ' DisConnect.
         DB.Connect()
+        ' The values before the save are put back in memory if the save is rolled back.
+        Dim oldTensyutsu() As Integer = clsGlobal.G_M_KANRI.Cast(Of PRJ_DBAccess.M_KANRI).Select(Function(k) k.Tensyutsu).ToArray()
+        Dim oldSotsugyo() As Integer = clsGlobal.G_M_KANRI.Cast(Of PRJ_DBAccess.M_KANRI).Select(Function(k) k.Sotsugyo).ToArray()
 
         Try
             DB.BeginTransaction()
@@ -168,6 +171,10 @@ Public Class F_JidoHyoji
 
             DB.Commit()
         Catch ex As Exception
+            For i As Integer = 0 To clsGlobal.G_M_KANRI.Count - 1
+                clsGlobal.G_M_KANRI(i).Tensyutsu = oldTensyutsu(i)
+                clsGlobal.G_M_KANRI(i).Sotsugyo = oldSotsugyo(i)
+            Next
             DB.RollBack()
             ' Rethrows so the caller does not close the dialog as saved.
             Throw
