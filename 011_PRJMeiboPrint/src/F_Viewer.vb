@@ -157,7 +157,7 @@ Public Class F_Viewer
                 rptMeibo.Dispose()
                 rptMeibo = Nothing
             End If
-            If Not ToolStripSeparator_Add Is Nothing Then
+            If Not ToolStripSeparator_Add Is Nothing AndAlso ToolStripSeparator_Add.Owner Is Nothing Then
                 ToolStripSeparator_Add.Dispose()
                 ToolStripSeparator_Add = Nothing
             End If
