@@ -6,6 +6,8 @@ Public Class F_ListBase
 
     Protected _Kumi As String = String.Empty
 
+    Private _IsRestoringNendo As Boolean = False
+
     Public Sub New()
 
         ' この呼び出しはデザイナーで必要です。
@@ -58,10 +60,16 @@ Public Class F_ListBase
     End Sub
 
     Private Sub cmbNendo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbNendo.SelectedIndexChanged
+        If _IsRestoringNendo Then Exit Sub
         ' Until a save succeeds, the stored year stays unchanged, so a refused save puts the old
         ' year back and skips the reload.
         If ExecuteSave() = False Then
-            cmbNendo.SelectedValue = _Nendo
+            _IsRestoringNendo = True
+            Try
+                cmbNendo.SelectedValue = _Nendo
+            Finally
+                _IsRestoringNendo = False
+            End Try
             Exit Sub
         End If
         _Nendo = cmbNendo.SelectedValue
