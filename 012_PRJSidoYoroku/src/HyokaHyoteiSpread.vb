@@ -165,7 +165,7 @@ Public Class HyokaHyoteiSpread
         Call SetHeader(0, HogosyaStr, "外国語活動の記録", 1, cnt, False)
 
         For Each GAIKOKUGO_DAT As PRJ_DBAccess.M_GAIKOKUGO In PRJ_YorokuSakusei.YorokuGlobal.M_GAIKOKUGO
-            If GAIKOKUGO_DAT.Visible = 1 Then
+            If GAIKOKUGO_DAT.Visible = 1 AndAlso GAIKOKUGO_DAT.UseFlag(intGakunen) Then
                 Call SetHeader(1, "EKanten" & GAIKOKUGO_DAT.KantenId.ToString, GAIKOKUGO_DAT.KantenNm, 1, 1, False)
             End If
         Next
@@ -880,7 +880,7 @@ Public Class HyokaHyoteiSpread
         MyBase.OnComboCloseUp(e)
         ' e.Column - 1 maps the sheet column back to ColumnList. In this class only SetSotugyoInfo
         ' defines SingakuGako, so _L_D_SINGAKU has been set when this branch runs.
-        If ColumnList(e.Column - 1).PropertyName = "SingakuGako" Then
+        If ColumnList(e.Column - 1).PropertyName = "SingakuGako" AndAlso Me.ActiveSheet.Cells(e.Row, e.Column).Value IsNot Nothing Then
             Dim SINGAKU_DAT As PRJ_DBAccess.D_SINGAKU
             SINGAKU_DAT = _L_D_SINGAKU.FindData(Me.ActiveSheet.Cells(e.Row, e.Column).Value.ToString)
             ' When the chosen name is not in the list, the address cell keeps its current value.
