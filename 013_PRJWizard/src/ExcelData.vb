@@ -283,7 +283,7 @@ Public Class ExcelData
                     If (Not String.IsNullOrEmpty(Me.Item(intCol))) Then
                         ' ECMAScript option makes \d match only ASCII 0-9, so full-width digits
                         ' fail the check.
-                        Dim r As New Regex("\d{3}-\d{4}", RegexOptions.ECMAScript)
+                        Dim r As New Regex("^\d{3}-\d{4}$", RegexOptions.ECMAScript)
                         Dim result As Boolean = r.IsMatch(Me.Item(intCol).ToString)
                         If result = False Then
                             prmErrorList.Add(New ImpErrorData(Me, "" & _MESSAGE.Item(intCol) & "は999-9999の形式で入力してください。"))
