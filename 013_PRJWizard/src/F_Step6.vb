@@ -187,6 +187,9 @@ Public Class F_Step6
 
         ' The list is only added to after the commit succeeds.
         _L_D_SINGAKU.Add(target)
+        If _L_D_SINGAKU.Count > 0 Then
+            VisibleNextButton()
+        End If
         ' 再表示
         lblCount.Text = StrConv(_L_D_SINGAKU.Count.ToString, VbStrConv.Wide) + " 箇所"
         SetNextId()
