@@ -127,7 +127,11 @@ Public Class F_Step8
         End If
 
         ' 値設定
+        Dim oldBackup(GL.clsGlobal.G_M_KANRI.Count - 1) As Integer
+        Dim oldYobi1(GL.clsGlobal.G_M_KANRI.Count - 1) As String
         For intRow As Integer = 0 To GL.clsGlobal.G_M_KANRI.Count - 1
+            oldBackup(intRow) = GL.clsGlobal.G_M_KANRI(intRow).Backup
+            oldYobi1(intRow) = GL.clsGlobal.G_M_KANRI(intRow).Yobi1
             If chkBackup.Checked = True Then
                 GL.clsGlobal.G_M_KANRI(intRow).Backup = 1
             Else
@@ -135,13 +139,6 @@ Public Class F_Step8
             End If
             GL.clsGlobal.G_M_KANRI(intRow).Yobi1 = cmbBackup.SelectedItem.Value.ToString
         Next
-
-        'バックアップフォルダパス
-        If GL.Path.P_BackupPass <> edtFolder.TextValue Then
-            ' The path is saved before the transaction begins, so a rollback does not undo it.
-            clsUtil.SavePhysicalPath("BackupPass", edtFolder.TextValue)
-            GL.Path.P_BackupPass = edtFolder.TextValue
-        End If
 
         ' DB更新
         Dim db As New clsDB
@@ -163,10 +160,21 @@ Public Class F_Step8
             ' The exception is rethrown after the rollback, and the connection is closed either
             ' way.
             db.RollBack()
+            For intRow As Integer = 0 To GL.clsGlobal.G_M_KANRI.Count - 1
+                GL.clsGlobal.G_M_KANRI(intRow).Backup = oldBackup(intRow)
+                GL.clsGlobal.G_M_KANRI(intRow).Yobi1 = oldYobi1(intRow)
+            Next
             Throw
         Finally
             db.DisConnect(True)
         End Try
+
+        'バックアップフォルダパス
+        If GL.Path.P_BackupPass <> edtFolder.TextValue Then
+            ' The path is saved only after the database update has been committed.
+            clsUtil.SavePhysicalPath("BackupPass", edtFolder.TextValue)
+            GL.Path.P_BackupPass = edtFolder.TextValue
+        End If
         Return True
     End Function
 End Class
