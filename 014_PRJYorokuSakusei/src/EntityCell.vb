@@ -444,7 +444,9 @@ Public Class EntityCell
                                 ' discarded.
                                 g2.ScaleTransform(FontScale / 100, 1)
 
-                                g2.DrawString(txt, f, New SolidBrush(clr), New Rectangle(0, 0, rPx.Width / (FontScale / 100), rPx.Height), fm)
+                                Using br As New SolidBrush(clr)
+                                    g2.DrawString(txt, f, br, New Rectangle(0, 0, rPx.Width / (FontScale / 100), rPx.Height), fm)
+                                End Using
                                 g2.ResetTransform()
                             End If
                         End If
@@ -457,6 +459,7 @@ Public Class EntityCell
                     g.DrawImage(bmp, rPx2.Left + 1, rPx2.Top + 1, rPx2.Width, rPx2.Height)
                     g.PageUnit = GraphicsUnit.Millimeter
                 End Using
+                f.Dispose()
 
             Else
                 ' libgdiplus lays out a Mono print job's text right only in Point units, and draws a
@@ -490,11 +493,15 @@ Public Class EntityCell
                         g.ResetTransform()
                         g.ScaleTransform(FontScale / 100, 1)
 
-                        g.DrawString(txt, f, New SolidBrush(clr), New Rectangle(rPx.Left / (FontScale / 100), rPx.Top, rPx.Width / (FontScale / 100), rPx.Height), fm)
+                        Using br As New SolidBrush(clr)
+                            g.DrawString(txt, f, br, New Rectangle(rPx.Left / (FontScale / 100), rPx.Top, rPx.Width / (FontScale / 100), rPx.Height), fm)
+                        End Using
                         g.ResetTransform()
                     End If
                 End If
                 g.PageUnit = GraphicsUnit.Millimeter
+                f.Dispose()
+                f2.Dispose()
             End If
         End If
     End Sub
@@ -517,7 +524,9 @@ Public Class EntityCell
             fm.FormatFlags = StringFormatFlags.NoWrap
             If prmText.Length = 1 Then
                 g.ScaleTransform(prmScale, 1)
-                g.DrawString(prmText, prmFont, New SolidBrush(c), New Rectangle(prmRect.Left / prmScale, prmRect.Top, prmRect.Width / prmScale, prmRect.Height), fm)
+                Using br As New SolidBrush(c)
+                    g.DrawString(prmText, prmFont, br, New Rectangle(prmRect.Left / prmScale, prmRect.Top, prmRect.Width / prmScale, prmRect.Height), fm)
+                End Using
                 g.ResetTransform()
 
                 Return
@@ -576,10 +585,12 @@ Public Class EntityCell
             For Each s As String In str
                 If String.IsNullOrEmpty(s) = False Then
                     If prmHAlignment <> Enum水平文字位置.均等割付 Then
-                        Dim r2 As New Rectangle(prmRect.Left / prmScale, y, prmRect.Width, iRowSpc)
+                        Dim r2 As New Rectangle(prmRect.Left / prmScale, y, prmRect.Width / prmScale, iRowSpc)
                         g.ResetTransform()
                         g.ScaleTransform(prmScale, 1)
-                        g.DrawString(s, prmFont, New SolidBrush(c), r2, fm)
+                        Using br As New SolidBrush(c)
+                            g.DrawString(s, prmFont, br, r2, fm)
+                        End Using
                         g.ResetTransform()
                     Else
                         ' 07.12.17
@@ -621,7 +632,9 @@ Public Class EntityCell
                             End If
                             g.ResetTransform()
                             g.ScaleTransform(prmScale, 1)
-                            g.DrawString(s.Substring(k, 1), prmFont, New SolidBrush(c), xFix / prmScale, y)
+                            Using br As New SolidBrush(c)
+                                g.DrawString(s.Substring(k, 1), prmFont, br, xFix / prmScale, y)
+                            End Using
                             g.ResetTransform()
                             x += Left空白 + myRect(k).Width * prmScale
                             If RightSpace > 0 Then
@@ -643,7 +656,9 @@ Public Class EntityCell
             fm.FormatFlags = StringFormatFlags.NoWrap
             If prmText.Length = 1 Then
                 g.ScaleTransform(prmScale, 1)
-                g.DrawString(prmText, prmFont, New SolidBrush(c), New Rectangle(prmRect.Left / prmScale, prmRect.Top, prmRect.Width / prmScale, prmRect.Height), fm)
+                Using br As New SolidBrush(c)
+                    g.DrawString(prmText, prmFont, br, New Rectangle(prmRect.Left / prmScale, prmRect.Top, prmRect.Width / prmScale, prmRect.Height), fm)
+                End Using
                 g.ResetTransform()
                 Return
             End If
@@ -706,7 +721,9 @@ Public Class EntityCell
                     If prmVAlinment <> Enum垂直文字位置.均等割付 Then
                         Dim r2 As New Rectangle(x / prmScale, prmRect.Top, w / prmScale, prmRect.Height)
                         g.ScaleTransform(prmScale, 1)
-                        g.DrawString(s, prmFont, New SolidBrush(c), r2, fm)
+                        Using br As New SolidBrush(c)
+                            g.DrawString(s, prmFont, br, r2, fm)
+                        End Using
                         g.ResetTransform()
                     Else
                         '' 均等割付設定の場合 '' 07.12.17
@@ -733,7 +750,7 @@ Public Class EntityCell
                         Else
                             Left空白 = Math.Floor((prmRect.Height - iMargin * 2 - h * 2 - intTotalHeight) / (s.Length - 1))
                         End If
-                        RightSpace = prmRect.Width - iMargin * 2 - h * 2 - w - Left空白 * (s.Length - 1)
+                        RightSpace = prmRect.Height - iMargin * 2 - h * 2 - intTotalHeight - Left空白 * (s.Length - 1)
 
                         '' 文字間を調整 ''
                         Dim y As Integer = h + prmRect.Top + iMargin
@@ -755,7 +772,9 @@ Public Class EntityCell
                             fm.FormatFlags = StringFormatFlags.DirectionVertical
 
                             g.ScaleTransform(prmScale, 1)
-                            g.DrawString(s.Substring(k, 1), prmFont, New SolidBrush(c), New Rectangle((x - (myRect(k).Left - prmRect.Left)) / prmScale, yFix, sSize.Width / prmScale, sSize.Height), fm)
+                            Using br As New SolidBrush(c)
+                                g.DrawString(s.Substring(k, 1), prmFont, br, New Rectangle((x - (myRect(k).Left - prmRect.Left)) / prmScale, yFix, sSize.Width / prmScale, sSize.Height), fm)
+                            End Using
                             g.ResetTransform()
 
                             y += Left空白 + myRect(k).Height
@@ -853,6 +872,7 @@ Public Class EntityCell
 
         '右端の余白を文字幅の20%にする
         Dim dblSpaceScale As Single = 0.2
+        Dim objOrgFont As Font = objFont
 
         '文字列の幅に応じてフォントの大きさを決定
         Do
@@ -863,11 +883,14 @@ Public Class EntityCell
                 Exit Do
             ElseIf sf2.Height > r1.Height Then
                 Dim dblFontSize As Single = objFont.SizeInPoints - 0.5!
+                Dim objPrevFont As Font = objFont
                 If dblFontSize < 4 Then
                     objFont = New Font(objFont.Name, 4, objFont.Style, GraphicsUnit.Point, objFont.GdiCharSet, objFont.GdiVerticalFont)
+                    If objPrevFont IsNot objOrgFont Then objPrevFont.Dispose()
                     Exit Do
                 Else
                     objFont = New Font(objFont.Name, dblFontSize, objFont.Style, GraphicsUnit.Point, objFont.GdiCharSet, objFont.GdiVerticalFont)
+                    If objPrevFont IsNot objOrgFont Then objPrevFont.Dispose()
                 End If
             End If
         Loop
@@ -925,8 +948,13 @@ Public Class EntityCell
         sTemp2 = sTemp2 + sTemp
         ' Layout was measured in r1 at scale 1, so the font is multiplied by sc only here to draw
         ' into the scaled pixel rectangle r2.
+        Dim objLastFont As Font = objFont
         objFont = New Font(objFont.FontFamily, objFont.SizeInPoints * sc, objFont.Style, GraphicsUnit.Point, 1, objFont.GdiVerticalFont)
-        g.DrawString(sTemp2, objFont, New SolidBrush(c), r2, Fm)
+        Using br As New SolidBrush(c)
+            g.DrawString(sTemp2, objFont, br, r2, Fm)
+        End Using
+        objFont.Dispose()
+        If objLastFont IsNot objOrgFont Then objLastFont.Dispose()
 
     End Sub
 End Class
