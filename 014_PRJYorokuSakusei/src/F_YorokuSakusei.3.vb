@@ -237,6 +237,8 @@ Partial Public Class F_YorokuSakusei
                         ' This test must come before 書式名 is reassigned on the next line.
                         If String.IsNullOrEmpty(書式名) Then btnSave1.Text = "上書き保存"
                         書式名 = .書式名
+                    Else
+                        Return
                     End If
                 End With
                 lblSyoshiki.Text = 書式名
@@ -585,10 +587,12 @@ Partial Public Class F_YorokuSakusei
     End Sub
 
     ''' <summary>
-    ''' There is no _LoadFlag check here. When 765 loads a different indent, that value is written
-    ''' back to the selection.
+    ''' When 765 loads a different indent under _LoadFlag, that value is not written back to the
+    ''' selection.
     ''' </summary>
     Private Sub numIndex_ValueChanged(sender As System.Object, e As System.EventArgs) Handles numHIndent.ValueChanged, numVIndent.ValueChanged
+        If _LoadFlag Then Exit Sub
+
         If sender Is Me.numVIndent Then
             Me.Panel1.SetSelectedCellVIndent(CInt(numVIndent.Value))
         Else
@@ -630,7 +634,7 @@ Partial Public Class F_YorokuSakusei
 
     Private Sub chkVertical_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles chkVertical.CheckedChanged
         '縦書き
-        Me.Panel1.SetSelectedCellVertical(chkVertical.Checked)
+        If Not _LoadFlag Then Me.Panel1.SetSelectedCellVertical(chkVertical.Checked)
         'インデント
         If rdbVAlignment4.Checked AndAlso chkVertical.Checked Then
             Label3.Visible = True
