@@ -61,14 +61,14 @@ Inherits ComControl.ComYorokuForm
     End Sub
 
     ''' <summary>
-    ''' This pushes the parent's state down the whole subtree. Only nodes with no child nodes add or
-    ''' remove list items; inner nodes only recurse.
+    ''' This pushes the parent's state down the whole subtree. Every node adds or removes its own
+    ''' list items; inner nodes also recurse.
     ''' </summary>
     Private Sub UpdateChildNode(ByVal prmNode As TreeNode)
         For Each wkNode As TreeNode In prmNode.Nodes
             Dim wkLinkItem = DirectCast(wkNode.Tag, S_LINKITEM)
             wkNode.Checked = prmNode.Checked
-            If wkNode.Nodes.Count = 0 Then SetLinkItem(wkLinkItem, wkNode.Checked)
+            SetLinkItem(wkLinkItem, wkNode.Checked)
             If wkNode.Nodes.Count > 0 Then UpdateChildNode(wkNode)
         Next
     End Sub
