@@ -92,7 +92,7 @@ Public Class KeisenStyleBox
     End Property
 
 #Region "罫線選択変更"
-    Private Sub rdbLineType_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbLineType0.CheckedChanged, rdbLineType1.CheckedChanged, rdbLineType2.CheckedChanged, rdbLineType3.CheckedChanged, rdbLineType4.CheckedChanged, rdbLineType5.CheckedChanged, rdbLineType6.CheckedChanged, chkPlace7.CheckedChanged
+    Private Sub rdbLineType_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdbLineType0.CheckedChanged, rdbLineType1.CheckedChanged, rdbLineType2.CheckedChanged, rdbLineType3.CheckedChanged, rdbLineType4.CheckedChanged, rdbLineType5.CheckedChanged, rdbLineType6.CheckedChanged, rdbLineType7.CheckedChanged, rdbLineType8.CheckedChanged
 
         Dim i As Integer, j As YorokuKeisen.Enum線種, chk As CheckBox
 
@@ -133,6 +133,8 @@ Public Class KeisenStyleBox
                 _LoadFlag = True
                 chk.Checked = True
                 _LoadFlag = False
+            Else
+                j = YorokuKeisen.Enum線種.なし
             End If
         End If
 
