@@ -37,7 +37,7 @@ Public Class YorokuCheckBox
             End If
             ' The control keeps its own copy of the assigned bitmap, so the caller may dispose its
             ' bitmap. The copy is disposed when a new image is assigned.
-            _OnImage = New Bitmap(value)
+            _OnImage = If(value Is Nothing, Nothing, New Bitmap(value))
             SetBackgroundImage()
         End Set
     End Property
@@ -56,7 +56,7 @@ Public Class YorokuCheckBox
             If _OffImage IsNot Nothing Then
                 _OffImage.Dispose()
             End If
-            _OffImage = New Bitmap(value)
+            _OffImage = If(value Is Nothing, Nothing, New Bitmap(value))
             SetBackgroundImage()
         End Set
     End Property
