@@ -424,11 +424,13 @@ Module YorokuCommon
         Dim strXmlFilePass As String = Path.Combine(GL.Path.P_XmlPass, strSyoshikiMei & ".xml")
 
         Dim clsDB As clsDB = New clsDB
+        Dim bytOld As Byte() = Nothing
+        If System.IO.File.Exists(strXmlFilePass) Then bytOld = System.IO.File.ReadAllBytes(strXmlFilePass)
         Try
             '書式のXMLを保存する
             Dim xml As New YorokuXml
             ' The XML is written before the database transaction starts. On any later failure the
-            ' file at this path is deleted, whether or not it existed before this call.
+            ' previous file is restored, or the file is deleted if none existed before this call.
             objEntityPage.SaveXML(xml)
             xml.SaveXML(strXmlFilePass)
 
@@ -447,7 +449,9 @@ Module YorokuCommon
 
         Catch ex As Exception
             clsDB.RollBack()
-            If System.IO.File.Exists(strXmlFilePass) Then
+            If bytOld IsNot Nothing Then
+                System.IO.File.WriteAllBytes(strXmlFilePass, bytOld)
+            ElseIf System.IO.File.Exists(strXmlFilePass) Then
                 System.IO.File.Delete(strXmlFilePass)
             End If
             Throw ex
@@ -495,6 +499,7 @@ Module YorokuCommon
         Dim strOPenFilePath As String = "C:\TAKE\LINKITEM.csv"
 
         FileOpen(intFileNo, strOPenFilePath, OpenMode.Output, OpenAccess.Write)
+        Try
 
         For Each DAT As PRJ_DBAccess.S_LINKITEM In YorokuGlobal.S_LINKITEM
             ' Only root items start the recursion. Children are written by the nested call at
@@ -504,7 +509,9 @@ Module YorokuCommon
             End If
         Next
 
-        FileClose(intFileNo)
+        Finally
+            FileClose(intFileNo)
+        End Try
 
     End Sub
 
