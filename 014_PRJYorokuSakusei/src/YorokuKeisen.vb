@@ -113,6 +113,7 @@ Public Class YorokuKeisen
                     Exit Sub
                 End If
             End If
+            Call Draw(prmEntities, g, r, Entity.GetColor(prmStyle, False, prmMain), False)
         End If
     End Sub
     ''' <summary>
