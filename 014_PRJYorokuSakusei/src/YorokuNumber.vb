@@ -62,7 +62,9 @@ Public Class YorokuNumber
         Set(ByVal value As String)
             ' Clamps to the limits. With MinValue 1 and MaxValue 10, "15" is stored as "10" and
             ' "-3" as "1".
-            If CInt(value) < _MinValue Then
+            If String.IsNullOrEmpty(value) Then
+                Me.Text = value
+            ElseIf CInt(value) < _MinValue Then
                 Me.Text = _MinValue.ToString
             ElseIf CInt(value) > _MaxValue Then
                 Me.Text = _MaxValue.ToString
@@ -103,6 +105,7 @@ Public Class YorokuNumber
     End Sub
 
     Protected Overloads Overrides Sub OnKeyDown(e As KeyEventArgs)
+        MyBase.OnKeyDown(e)
         If e.KeyCode = Keys.Enter AndAlso Not e.Shift AndAlso Not e.Control Then
             ' Enter on an empty box is not handled here, so focus stays put.
             If Not String.IsNullOrEmpty(Me.Text) Then
