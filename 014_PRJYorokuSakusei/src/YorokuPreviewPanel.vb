@@ -1554,7 +1554,7 @@ Public Class YorokuPreviewPanel : Inherits Panel
         Dim buf As YorokuUndoRedoBuffer = _Entities.UndoRedoManager.Undo()
         If buf.選択内容 IsNot Nothing AndAlso buf.選択内容.選択種別 <> SelectedCells.Enum選択種別.なし Then
             Dim flg As Boolean = False
-            If buf.選択内容.選択種別 = _Selections(0).選択種別 Then
+            If _Selections.Count > 0 AndAlso buf.選択内容.選択種別 = _Selections(0).選択種別 Then
                 Select Case _Selections(0).選択種別
                     Case SelectedCells.Enum選択種別.列
                         If buf.選択内容.MinCol <> _Selections(0).MinCol OrElse _
@@ -1608,7 +1608,7 @@ Public Class YorokuPreviewPanel : Inherits Panel
         Dim buf As YorokuUndoRedoBuffer = _Entities.UndoRedoManager.Redo()
         If buf.選択内容 IsNot Nothing AndAlso buf.選択内容.選択種別 <> SelectedCells.Enum選択種別.なし Then
             Dim flg As Boolean = False
-            If buf.選択内容.選択種別 = _Selections(0).選択種別 Then
+            If _Selections.Count > 0 AndAlso buf.選択内容.選択種別 = _Selections(0).選択種別 Then
                 Select Case _Selections(0).選択種別
                     Case SelectedCells.Enum選択種別.列
                         If buf.選択内容.MinCol <> _Selections(0).MinCol OrElse _
@@ -1670,6 +1670,10 @@ Public Class YorokuPreviewPanel : Inherits Panel
     End Sub
     Private Sub CopyCell()
 
+        Dim ent As New Entity(_Entities)
+        ent.Copy(_Selections(0).Entity)
+        _CopyEntity = New List(Of Entity)
+        _CopyEntity.Add(ent)
         _CopyCell = New SelectedItem()
         _CopyCell.Entity = _Selections(0).Entity
         _CopyCell.選択種別 = _Selections(0).選択種別
