@@ -52,8 +52,10 @@ Public Class YorokuSingle
 
     Protected Overrides Sub OnSpinDown(ByVal e As System.EventArgs)
         MyBase.OnSpinDown(e)
-        If Me.Value < _MinValue OrElse Me.Text > _MaxValue Then
+        If Me.Text <> "" AndAlso Me.Value < _MinValue Then
             Me.Value = _MinValue
+        ElseIf Me.Text <> "" AndAlso Me.Value > _MaxValue Then
+            Me.Value = _MaxValue
         End If
     End Sub
 
@@ -98,6 +100,7 @@ Public Class YorokuSingle
                 e.SuppressKeyPress = True
             End If
         End If
+        MyBase.OnKeyDown(e)
     End Sub
 
 End Class
