@@ -101,6 +101,7 @@ Public Class YorokuSpread
         _ExcelPaste = True
         Dim pasteevent As New FarPoint.Win.Spread.ClipboardPastingEventArgs
         OnClipboardPasting(pasteevent)
+        _ExcelPaste = False
     End Sub
 
     Protected Overrides Sub OnClipboardPasting(ByVal e As FarPoint.Win.Spread.ClipboardPastingEventArgs)
