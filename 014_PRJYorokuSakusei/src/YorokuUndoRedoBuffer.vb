@@ -59,13 +59,14 @@ Public Class YorokuUndoRedoBuffer
 
     Public Sub Undo()
         Dim I As Integer
-        ' Orders the steps by their Before position, lowest first, so deleted items are reinserted
-        ' from the lowest position upward.
+        ' Orders the steps that have a Before state by its position, lowest first, so deleted items
+        ' are reinserted from the lowest position upward.
         For I = 0 To Count - 1
             For J As Integer = I + 1 To Count - 1
                 Dim aYorokuRedoUndo As YorokuUndoRedoItem = Me(I)
                 Dim bYorokuRedoUndo As YorokuUndoRedoItem = Me(J)
-                If aYorokuRedoUndo.Before.Index > bYorokuRedoUndo.Before.Index Then
+                If aYorokuRedoUndo.Before IsNot Nothing AndAlso bYorokuRedoUndo.Before IsNot Nothing AndAlso
+                   aYorokuRedoUndo.Before.Index > bYorokuRedoUndo.Before.Index Then
                     Me(I) = bYorokuRedoUndo
                     Me(J) = aYorokuRedoUndo
                 End If
