@@ -45,7 +45,7 @@ Public Class YorokuUndoRedoManager
         ' them together.
         If Me.Count <> 0 AndAlso prmEditType = YorokuUndoRedoBuffer.Enum編集内容.テキスト Then
             Dim LastBuf As YorokuUndoRedoBuffer = Me(Count - 1)
-            If LastBuf.選択内容 IsNot Nothing AndAlso s.Equals(LastBuf.選択内容) Then Return LastBuf
+            If LastBuf.編集内容 = YorokuUndoRedoBuffer.Enum編集内容.テキスト AndAlso LastBuf.選択内容 IsNot Nothing AndAlso s.Equals(LastBuf.選択内容) Then Return LastBuf
         End If
 
         Dim aBuffer As New YorokuUndoRedoBuffer
