@@ -52,7 +52,7 @@ Public Class YorokuValueManager
                 Select Case strSplit(0)
                     Case "M_GAKUSYU_HYOTEI"
                         Dim D = M_GAKUSYU_HYOTEI.FindData(DAT.SubjectId)
-                        Obj = D.GetType.InvokeMember(strSplit(1), BindingFlags.GetProperty, Nothing, D, Nothing)
+                        Obj = If(D Is Nothing, Nothing, D.GetType.InvokeMember(strSplit(1), BindingFlags.GetProperty, Nothing, D, Nothing))
                         If Obj IsNot Nothing Then
                             result = Obj.ToString
                         End If
