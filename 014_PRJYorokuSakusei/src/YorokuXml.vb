@@ -73,10 +73,27 @@ Public Class YorokuXml
 					' A nested element reads the property's current object and fills that
 					' object in place. The property must already hold an instance.
 					Dim v As Object = e.GetType.InvokeMember(node.Name, Reflection.BindingFlags.GetProperty, Nothing, e, New Object() {})
-					LoadXML(node, v)
+					LoadObject(node, v)
 			End Select
 		Next
 	End Sub
+
+	Private Shared Sub LoadObject(ByVal prmParent As XmlNode, ByVal target As Object)
+		For Each node As XmlNode In prmParent.ChildNodes
+			Select Case node.NodeType
+				Case XmlNodeType.Text
+					SetProperty(target, prmParent.Name, node.InnerText)
+				Case XmlNodeType.Element
+					Dim v As Object = target.GetType.InvokeMember(node.Name, Reflection.BindingFlags.GetProperty, Nothing, target, New Object() {})
+					LoadObject(node, v)
+			End Select
+		Next
+	End Sub
+
+	Private Shared Function IsSimpleProperty(ByVal target As Object, ByVal strTag As String) As Boolean
+		Dim ta As System.Reflection.PropertyInfo = target.GetType().GetProperty(strTag)
+		Return (ta IsNot Nothing) AndAlso (ta.PropertyType.IsValueType OrElse ta.PropertyType Is GetType(String))
+	End Function
 
 	Private Shared Sub LoadXML(ByVal rd As XmlTextReader, ByVal objEntityPage As EntityPage)
 		Dim bolIn As Boolean
@@ -159,6 +176,8 @@ Public Class YorokuXml
 				Else
 					If rd.NodeType = XmlNodeType.Text Then
 						SetProperty(target, rd.Name, rd.Value)
+					ElseIf IsSimpleProperty(target, rd.Name) Then
+						SetProperty(target, rd.Name, rd.ReadString())
 					Else
 						Try
 							obj = target.GetType().InvokeMember(rd.Name,
