@@ -12,8 +12,8 @@ Public Module mdlCommon
     ''' <param name="prmProperty">プロパティ(.で連結)</param>
     Public Function GetProperty(ByVal target As Object, ByVal prmProperty As String) As Object
 
-        ' Each dot-separated name is read in turn. A step that throws is skipped, so for "A.B.C"
-        ' with B failing, C is read on A.
+        ' Each dot-separated name is read in turn. A step that throws passes its error to the
+        ' caller.
         Dim props As String() = prmProperty.Split(".")
         Dim _target As Object = target
         For Each prop As String In props
@@ -21,6 +21,7 @@ Public Module mdlCommon
                 _target = _target.GetType().InvokeMember(prop, System.Reflection.BindingFlags.GetProperty, Nothing, _target, New Object() {})
                 If _target Is Nothing Then Return _target
             Catch ex As Exception
+                Throw
             End Try
         Next
 
@@ -46,6 +47,7 @@ Public Module mdlCommon
                 ' An empty step ends the call without setting anything.
                 If _target Is Nothing Then Exit Sub
             Catch ex As Exception
+                Throw
             End Try
         Next
 
