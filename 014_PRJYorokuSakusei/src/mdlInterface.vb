@@ -144,7 +144,12 @@ Public Module mdlInterface
         Dim DBFrom As New ComLib.DB.clsDB
 
         DBTo.Connect()
-        DBFrom.Connect(System.IO.Path.Combine(strDir, "YorokuHaihu.db"))
+        Try
+            DBFrom.Connect(System.IO.Path.Combine(strDir, "YorokuHaihu.db"))
+        Catch
+            Call DBTo.DisConnect(True)
+            Throw
+        End Try
 
         '一気に読み込んで書き込む・・
 
