@@ -175,6 +175,25 @@ Public Class ComControlTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub Button_AClickHandlerThatFails_LeavesTheButtonWorking()
+        Using owner As New Form With {.ShowInTaskbar = False}, btn As New ComYorokuButton
+            owner.Controls.Add(btn)
+            Dim clicks As Integer = 0
+            AddHandler btn.Click, Sub()
+                                      clicks += 1
+                                      If clicks = 1 Then Throw New InvalidOperationException("保存できませんでした")
+                                  End Sub
+            Dim onMouseClick As Reflection.MethodInfo = GetType(Control).GetMethod("OnMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            Dim press As New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)
+            Assert.Throws(Of Reflection.TargetInvocationException)(Sub() onMouseClick.Invoke(btn, {press}))
+            ' 失敗のあとも砂時計は消え、次のクリックは受け付ける
+            Assert.Equal(Cursors.Default, owner.Cursor)
+            onMouseClick.Invoke(btn, {press})
+            Assert.Equal(2, clicks)
+        End Using
+    End Sub
+
     ''' <summary>出ている箱のボタンをマウスで押したことにする。ボタンが無ければ箱を閉じてテストを止めない。</summary>
     Private Shared Sub PressWhenShown(clicker As Timer, button As String)
         Dim msg As Form = Application.OpenForms.OfType(Of ComYorokuMessage)().FirstOrDefault(Function(f) f.Visible)

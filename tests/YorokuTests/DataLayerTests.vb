@@ -97,9 +97,12 @@ Public Class DataLayerTests
                 Assert.Equal(2, sido.Count)
                 Dim second As D_SIDO = sido.FindData(back.Id, 2)
                 second.SogoSyoken = "よく頑張った"
+                ' 出席停止・忌引と欠席が空欄(-1)なら出席日数は授業日数のまま
+                second.Jnichi = 200 : second.Kibiki = -1 : second.KessekiNisu = -1
                 sido.Update(db, False)
                 sido.LoadData(db, back.Id, -1, 0, vbTab)
                 Assert.Equal("よく頑張った", sido.FindData(back.Id, 2).SogoSyoken)
+                Assert.Equal(200L, db.Fill("SELECT intSyusekiNisu FROM D_SIDO WHERE lngIdJido = @p0 AND bytNen = 2", back.Id).Rows(0)(0))
             Finally
                 db.DisConnect()
             End Try

@@ -113,6 +113,13 @@ Public Class LayoutToolTests
         ents.UndoRedoManager.Redo()
         Assert.Equal(New PointF(30, 25), ents(0).P1)
         Assert.Equal(New PointF(70, 45), ents(0).P2)
+
+        ' 二つの図形を貼り付けると、一度の元に戻すで二つとも消える
+        ents.AddNew(NewEntity(ents, Entity.Enum図形種別.四角, 100, 10, 140, 30))
+        ents.Copy(New List(Of Entity) From {ents(0), ents(1)}, Entities.Enumコピー種類.キーボード, New PointF(0, 0))
+        Assert.Equal(4, ents.Count)
+        ents.UndoRedoManager.Undo()
+        Assert.Equal(2, ents.Count)
     End Sub
 
     <Fact>
