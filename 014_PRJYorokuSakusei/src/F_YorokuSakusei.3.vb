@@ -199,12 +199,12 @@ Partial Public Class F_YorokuSakusei
         Me.cmbScale.Text = Me.Panel1.Entities.ScaleString
 
         'グリッドサイズ
-        Dim aa = Me.Panel1.Entities.GridSize
+        Dim gridSize = Me.Panel1.Entities.GridSize
         ' This must stay the inverse of the grid handler at 476. Any size other than 5 or 1 maps
         ' to index 0, and that handler then writes 0.5 back to the page.
-        If aa = 5 Then
+        If gridSize = 5 Then
             Me.cmbGrid.SelectedIndex = 2
-        ElseIf aa = 1 Then
+        ElseIf gridSize = 1 Then
             Me.cmbGrid.SelectedIndex = 1
         Else
             Me.cmbGrid.SelectedIndex = 0
@@ -498,8 +498,8 @@ Partial Public Class F_YorokuSakusei
         If Me.cmbScale.Text = "ページ幅" Then
             Me.Panel1.Entities.ZoomType = Entities.Enumスケール種類.ページ幅
         Else
-            Dim aa As Integer = 0
-            If Integer.TryParse(Me.cmbScale.Text, aa) = False Then
+            Dim scalePercent As Integer = 0
+            If Integer.TryParse(Me.cmbScale.Text, scalePercent) = False Then
                 ' The flag stops the reset of the text from re-entering this handler.
                 _LoadFlag = True
                 Me.cmbScale.Text = _EntityPage(0).DrawScale.ToString()
@@ -507,7 +507,7 @@ Partial Public Class F_YorokuSakusei
                 Exit Sub
             End If
             ' In VB, / on integers gives a Double, so "75" becomes 0.75, not 0.
-            Me.Panel1.Entities.DrawScale = aa / 100
+            Me.Panel1.Entities.DrawScale = scalePercent / 100
         End If
 
         Me.Panel1.Focus()
@@ -717,10 +717,10 @@ Partial Public Class F_YorokuSakusei
             Exit Sub
         End If
 
-        Dim aa As Entity.Enum図形種別
-        aa = s.GetEntityType
+        Dim entityType As Entity.Enum図形種別
+        entityType = s.GetEntityType
 
-        Select Case aa
+        Select Case entityType
             Case Entity.Enum図形種別.複数種類
                 pnlLineBase.Visible = False
                 pnlKeisenBase.Visible = False
@@ -793,11 +793,11 @@ Partial Public Class F_YorokuSakusei
                 txtCellText.Enabled = False
                 btnUnlink.Visible = True
 
-                Dim aa As PRJ_DBAccess.S_LINKITEM = YorokuGlobal.S_LINKITEM.FindData(c.LinkId)
+                Dim linkItem As PRJ_DBAccess.S_LINKITEM = YorokuGlobal.S_LINKITEM.FindData(c.LinkId)
 
                 ' The entry-year options are offered only for link items that carry entry or
                 ' transfer-entry data.
-                If aa.NyugakuHennyugaku = True Then
+                If linkItem.NyugakuHennyugaku = True Then
                     chkNyugaku.Visible = True
                     chkHennyugaku.Visible = True
                     Me.chkNyugaku.Checked = c.NyugakuDisplay
