@@ -143,14 +143,14 @@ Public Class D_SIDO
     ''' </summary>
     Public Property YouSyuseki As Integer
         Get
-            Dim nnn As Integer = Jnichi
-            Dim kkk As Integer = Kibiki
+            Dim intJnichi As Integer = Jnichi
+            Dim intKibiki As Integer = Kibiki
             ' This check must come before the two replacements below. Otherwise both fields
             ' would be turned into 0 first and the case could not be told apart.
-            If nnn = -1 AndAlso kkk = -1 Then Return 0
-            If nnn = -1 Then nnn = 0
-            If kkk = -1 Then kkk = 0
-            Return (nnn - kkk)
+            If intJnichi = -1 AndAlso intKibiki = -1 Then Return 0
+            If intJnichi = -1 Then intJnichi = 0
+            If intKibiki = -1 Then intKibiki = 0
+            Return (intJnichi - intKibiki)
         End Get
         Set(value As Integer)
         End Set
