@@ -333,7 +333,7 @@ Inherits ComControl.ComYorokuForm
         End If
     End Sub
 
-    Private Sub RadioButton3_CheckedChanged(sender As Object, e As EventArgs) Handles rdbLayout.CheckedChanged
+    Private Sub rdbLayout_CheckedChanged(sender As Object, e As EventArgs) Handles rdbLayout.CheckedChanged
         ' CheckedChanged also fires when the button loses its check, and only the newly checked
         ' button may switch modes.
         If rdbLayout.Checked = False Then Return
