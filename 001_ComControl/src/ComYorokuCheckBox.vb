@@ -201,15 +201,16 @@ Public Class ComYorokuCheckBox
         End If
 
         Me.FindForm().Cursor = Cursors.WaitCursor
+        Try
+            _Checked = Not (_Checked)
 
-        _Checked = Not (_Checked)
+            'イメージを再作成
+            CreateImage()
 
-        'イメージを再作成
-        CreateImage()
-
-        RaiseEvent CheckedChanged(Me, System.EventArgs.Empty)
-
-        Me.FindForm().Cursor = Cursors.Default
+            RaiseEvent CheckedChanged(Me, System.EventArgs.Empty)
+        Finally
+            Me.FindForm().Cursor = Cursors.Default
+        End Try
 
     End Sub
 
