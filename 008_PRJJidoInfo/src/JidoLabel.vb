@@ -30,30 +30,30 @@ Public Class JidoLabel
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
         ' The base OnPaint is not called, so only what is drawn here appears.
         Using sf As System.Drawing.StringFormat = New System.Drawing.StringFormat(), foreBrush As New System.Drawing.SolidBrush(Me.ForeColor), starBrush As New System.Drawing.SolidBrush(System.Drawing.Color.FromArgb(235, 105, 100))
-        '文字の配置を指定
-        sf.Alignment = System.Drawing.StringAlignment.Near
-        sf.LineAlignment = System.Drawing.StringAlignment.Center
+            '文字の配置を指定
+            sf.Alignment = System.Drawing.StringAlignment.Near
+            sf.LineAlignment = System.Drawing.StringAlignment.Center
 
-        e.Graphics.DrawString(Me._TextString,
-                              Me.Font,
-                              foreBrush,
-                              Me.ClientRectangle,
-                              sf)
-        If (星印) Then
-            Dim rect As System.Drawing.Rectangle
-            Dim sizeBase As SizeF = e.Graphics.MeasureString(Me._TextString, Me.Font)
-            Dim sizeStar As SizeF = e.Graphics.MeasureString("＊", Me.Font)
-            ' The star starts right after the measured text width. The SizeF widths are converted
-            ' to Integer here.
-            rect = New System.Drawing.Rectangle(sizeBase.Width, 0,
-                                                sizeStar.Width, Me.ClientRectangle.Height)
-
-            e.Graphics.DrawString("＊",
+            e.Graphics.DrawString(Me._TextString,
                                   Me.Font,
-                                  starBrush,
-                                  rect,
+                                  foreBrush,
+                                  Me.ClientRectangle,
                                   sf)
-        End If
+            If (星印) Then
+                Dim rect As System.Drawing.Rectangle
+                Dim sizeBase As SizeF = e.Graphics.MeasureString(Me._TextString, Me.Font)
+                Dim sizeStar As SizeF = e.Graphics.MeasureString("＊", Me.Font)
+                ' The star starts right after the measured text width. The SizeF widths are converted
+                ' to Integer here.
+                rect = New System.Drawing.Rectangle(sizeBase.Width, 0,
+                                                    sizeStar.Width, Me.ClientRectangle.Height)
+
+                e.Graphics.DrawString("＊",
+                                      Me.Font,
+                                      starBrush,
+                                      rect,
+                                      sf)
+            End If
         End Using
     End Sub
 

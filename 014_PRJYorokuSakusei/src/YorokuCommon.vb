@@ -501,13 +501,13 @@ Module YorokuCommon
         FileOpen(intFileNo, strOPenFilePath, OpenMode.Output, OpenAccess.Write)
         Try
 
-        For Each DAT As PRJ_DBAccess.S_LINKITEM In YorokuGlobal.S_LINKITEM
-            ' Only root items start the recursion. Children are written by the nested call at
-            ' deeper levels.
-            If DAT.ParentItem Is Nothing Then
-                OutputLinkItem(intFileNo, DAT, 1)
-            End If
-        Next
+            For Each DAT As PRJ_DBAccess.S_LINKITEM In YorokuGlobal.S_LINKITEM
+                ' Only root items start the recursion. Children are written by the nested call at
+                ' deeper levels.
+                If DAT.ParentItem Is Nothing Then
+                    OutputLinkItem(intFileNo, DAT, 1)
+                End If
+            Next
 
         Finally
             FileClose(intFileNo)
