@@ -48,20 +48,24 @@ Public Class SqlSupporter
                .Append(",")
             End If
 
-            If _ColumnInfo(ii).Value Is Nothing OrElse TypeOf (_ColumnInfo(ii).Value) Is DBNull Then
-               .Append("NULL")
-            ElseIf TypeOf (_ColumnInfo(ii).Value) Is Date Then
-               .Append("'" & CDate(_ColumnInfo(ii).Value).ToString("yyyy-MM-dd'T'HH:mm:ss.fff", CultureInfo.InvariantCulture) & "'")
-            ElseIf TypeOf (_ColumnInfo(ii).Value) Is String Then
-               .Append("'" & _ColumnInfo(ii).Value.ToString.Replace("'", "''") & "'")
-            Else
-               .Append(_ColumnInfo(ii).Value.ToString)
-            End If
+            .Append(ToLiteral(_ColumnInfo(ii).Value))
          Next
          .Append(")")
       End With
 
       Return strSQL.ToString
+   End Function
+
+   ''' <summary>A column value as an SQL literal: NULL, a quoted date or string, or the value's text.</summary>
+   Private Shared Function ToLiteral(ByVal value As Object) As String
+      If value Is Nothing OrElse TypeOf value Is DBNull Then
+         Return "NULL"
+      ElseIf TypeOf value Is Date Then
+         Return "'" & CDate(value).ToString("yyyy-MM-dd'T'HH:mm:ss.fff", CultureInfo.InvariantCulture) & "'"
+      ElseIf TypeOf value Is String Then
+         Return "'" & value.ToString.Replace("'", "''") & "'"
+      End If
+      Return value.ToString
    End Function
 
    Public Function UpdateSql(ByVal strTable As String, ByVal ParamArray strWhere() As Object) As String
@@ -75,15 +79,7 @@ Public Class SqlSupporter
             End If
             .Append(_ColumnInfo(ii).ColumnName)
             .Append(" = ")
-            If _ColumnInfo(ii).Value Is Nothing OrElse TypeOf (_ColumnInfo(ii).Value) Is DBNull Then
-               .Append("NULL")
-            ElseIf TypeOf (_ColumnInfo(ii).Value) Is Date Then
-               .Append("'" & CDate(_ColumnInfo(ii).Value).ToString("yyyy-MM-dd'T'HH:mm:ss.fff", CultureInfo.InvariantCulture) & "'")
-            ElseIf TypeOf (_ColumnInfo(ii).Value) Is String Then
-               .Append("'" & _ColumnInfo(ii).Value.ToString.Replace("'", "''") & "'")
-            Else
-               .Append(_ColumnInfo(ii).Value.ToString)
-            End If
+            .Append(ToLiteral(_ColumnInfo(ii).Value))
          Next
          If strWhere IsNot Nothing AndAlso strWhere.Length > 0 Then
             With .Append(" WHERE ")
