@@ -62,30 +62,18 @@ Public Class YorokuXml
 		Return bolRet
 	End Function
 
-	Private Shared Sub LoadXML(ByVal prmParent As XmlNode, ByVal e As Entity)
+	Private Shared Sub LoadXML(ByVal prmParent As XmlNode, ByVal target As Object)
 		For Each node As XmlNode In prmParent.ChildNodes
 			Select Case node.NodeType
 				Case XmlNodeType.Text
 					' A text child sets the property named by its parent element. The element
 					' names must therefore match property names.
-					SetProperty(e, prmParent.Name, node.InnerText)
+					SetProperty(target, prmParent.Name, node.InnerText)
 				Case XmlNodeType.Element
 					' A nested element reads the property's current object and fills that
 					' object in place. The property must already hold an instance.
-					Dim v As Object = e.GetType.InvokeMember(node.Name, Reflection.BindingFlags.GetProperty, Nothing, e, New Object() {})
-					LoadObject(node, v)
-			End Select
-		Next
-	End Sub
-
-	Private Shared Sub LoadObject(ByVal prmParent As XmlNode, ByVal target As Object)
-		For Each node As XmlNode In prmParent.ChildNodes
-			Select Case node.NodeType
-				Case XmlNodeType.Text
-					SetProperty(target, prmParent.Name, node.InnerText)
-				Case XmlNodeType.Element
 					Dim v As Object = target.GetType.InvokeMember(node.Name, Reflection.BindingFlags.GetProperty, Nothing, target, New Object() {})
-					LoadObject(node, v)
+					LoadXML(node, v)
 			End Select
 		Next
 	End Sub
