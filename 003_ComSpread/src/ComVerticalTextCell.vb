@@ -43,8 +43,9 @@ Public Class ComVerticalTextCell
         Dim sf As New System.Drawing.StringFormat
         sf.FormatFlags = Drawing.StringFormatFlags.DirectionVertical
 
-        If Not (appearance.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left OrElse
-                appearance.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.General) Then
+        Dim rtl As Boolean = Not (appearance.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left OrElse
+                                  appearance.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.General)
+        If rtl Then
             ' Every alignment other than Left and General also sets right-to-left, so vertical lines are
             ' laid out from the right edge of the layout rectangle.
             sf.FormatFlags = sf.FormatFlags Or Drawing.StringFormatFlags.DirectionRightToLeft
@@ -60,8 +61,6 @@ Public Class ComVerticalTextCell
                 ' libgdiplus draws vertical text as nothing: under Mono the characters are set one
                 ' per line in columns as high as the cell, right to left unless aligned left or general.
                 Dim t = value.ToString(), n = Math.Max(1, CInt(Math.Floor(r.Height / g.MeasureString(t, font).Height)))
-                Dim rtl = Not (appearance.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.Left OrElse
-                               appearance.HorizontalAlignment = FarPoint.Win.Spread.CellHorizontalAlignment.General)
                 ' Character i goes to line i Mod n of column i \ n; a later column stands left of it when rtl.
                 Dim lines(Math.Min(n, t.Length) - 1) As String
                 For i = 0 To t.Length - 1
