@@ -225,10 +225,7 @@ Public Class ComEdit
             ' While ReadOnly is True the copy-only menu is kept. Otherwise this setter builds
             ' the editable menu.
             mblnEnableFormExcel = value
-            If MyBase.ReadOnly Then
-                Me.ReadOnly = True
-                Return
-            End If
+            If MyBase.ReadOnly Then Return
             If Not CustomMenu Is Nothing Then
                 CustomMenu.Dispose()
             End If
