@@ -204,14 +204,13 @@ Public Class Backup
 
                         For c As Integer = 0 To dt.Columns.Count - 1
                             If c <> 0 Then sb.Append(",")
-                            Dim v As String = row(c).ToString
-                            ' Each value is written as a quoted text literal, with single quotes
-                            ' doubled so the value cannot end the literal early.
-                            sb.Append("'" & v.Replace("'", "''") & "'")
+                            ' Each value goes in as a parameter, so NULL, numbers and text keep
+                            ' the type they have in the backup.
+                            sb.Append("@p" & c.ToString)
                         Next
                         sb.Append(")")
 
-                        DBName.Execute(sb.ToString)
+                        DBName.Execute(sb.ToString, row.ItemArray)
 
                     Next
                 End Using

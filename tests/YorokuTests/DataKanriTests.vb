@@ -154,10 +154,16 @@ Public Class DataKanriTests
             Dim folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(t.Folder, "手動")).FullName
             Dim plainCopy As String = IO.Path.Combine(t.Folder, "copy.db")
             IO.File.Copy(t.DBPath, plainCopy)
+            Dim db As clsDB = t.Open()
+            Try
+                db.Execute("UPDATE D_SIDO SET strSyoken = NULL WHERE lngIdJido = @p0", ids(0))
+            Finally
+                db.DisConnect()
+            End Try
             Using frm As New F_DataKanri
                 Drive(Sub() frm.ManualBackup(folder), AddressOf CloseMessage)
             End Using
-            Dim db As clsDB = t.Open()
+            db = t.Open()
             Try
                 Dim jido As New D_JIDO With {.Id = ids(1), .DelFlag = 1}
                 jido.Update(db, False)
@@ -180,6 +186,8 @@ Public Class DataKanriTests
             db = t.Open()
             Try
                 list.LoadData(db, clsGlobal.G_M_SYSTEM.Nendo, 2, "1")
+                ' 空欄(NULL)は空文字にならずに戻る
+                Assert.Equal(1L, db.Fill("SELECT COUNT(*) FROM D_SIDO WHERE strSyoken IS NULL").Rows(0)(0))
             Finally
                 db.DisConnect()
             End Try
