@@ -183,9 +183,10 @@ Public Class ComSpread
     End Sub
 
     Protected Overrides Sub OnEditModeOff(ByVal e As EventArgs)
-        ' The active row can point past the end after rows are removed. In that case this returns
-        ' before touching cells and also skips the base call.
-        If ActiveSheet.ActiveRowIndex >= ActiveSheet.RowCount Then
+        ' The active row can point past the end after rows are removed, or be -1 after an empty
+        ' list was loaded. In that case this returns before touching cells and also skips the
+        ' base call.
+        If ActiveSheet.ActiveRowIndex < 0 OrElse ActiveSheet.ActiveRowIndex >= ActiveSheet.RowCount Then
             Return
         End If
 
@@ -612,7 +613,8 @@ Public Class ComSpread
 
         ' A number outside CustomMinValue..CustomMaxValue is clamped. For example, with a range of
         ' 0..100, 150 becomes 100. The text is parsed as an Integer, and non-integer text throws.
-        If TypeOf ActiveSheet.Cells(intRow, intCol).CellType Is ComNumberCellType Then
+        ' With no active cell (-1 after an empty list was loaded) there is nothing to clamp.
+        If intRow >= 0 AndAlso TypeOf ActiveSheet.Cells(intRow, intCol).CellType Is ComNumberCellType Then
             If ActiveSheet.Cells(intRow, intCol).Value IsNot Nothing AndAlso Not String.IsNullOrEmpty(ActiveSheet.Cells(intRow, intCol).Value.ToString) Then
                 Dim intValue As Integer = CType(ActiveSheet.Cells(intRow, intCol).Value.ToString, Integer)
                 Dim CellType As ComNumberCellType = CType(ActiveSheet.Cells(intRow, intCol).CellType, ComNumberCellType)
@@ -635,13 +637,13 @@ Public Class ComSpread
 
     Protected Overrides Sub OnLeaveCell(ByVal e As LeaveCellEventArgs)
         ' Moving into a header row is cancelled. The cell being left gets the same clamp as
-        ' OnValidating.
+        ' OnValidating; there is none to leave when the active cell is -1.
         If e.NewRow < ActiveSheet.FrozenRowCount Then
             e.Cancel = True
             Return
         End If
 
-        If TypeOf ActiveSheet.Cells(e.Row, e.Column).CellType Is ComNumberCellType Then
+        If e.Row >= 0 AndAlso TypeOf ActiveSheet.Cells(e.Row, e.Column).CellType Is ComNumberCellType Then
             If ActiveSheet.Cells(e.Row, e.Column).Value IsNot Nothing AndAlso Not String.IsNullOrEmpty(ActiveSheet.Cells(e.Row, e.Column).Value.ToString) Then
                 Dim intValue As Integer = CType(ActiveSheet.Cells(e.Row, e.Column).Value.ToString, Integer)
                 Dim CellType As ComNumberCellType = CType(ActiveSheet.Cells(e.Row, e.Column).CellType, ComNumberCellType)
@@ -1187,8 +1189,7 @@ Public Class ComSpread
             Me.StartCellEditing(EventArgs.Empty, False)
 
         Else
-            ' Other members read ActiveRowIndex and ActiveColumnIndex, so these -1 values reach
-            ' them when the sheet has no data rows.
+            ' OnEditModeOff, OnLeaveCell and OnValidating skip their cell reads while these are -1.
             ActiveSheet.ActiveRowIndex = -1
             ActiveSheet.ActiveColumnIndex = -1
         End If

@@ -675,6 +675,7 @@ Namespace FarPoint.Win.Spread
 
         Default Public ReadOnly Property Item(row As Integer, column As Integer) As Cell
             Get
+                If Not _s.IsValidCell(row, column) Then Throw New IndexOutOfRangeException()
                 Return New Cell(_s, row, column, row, column)
             End Get
         End Property

@@ -56,6 +56,9 @@ Public Class ComSpreadTests
                 Dim list As New LIST_D_JIDO
                 list.LoadData(db, 2026, 2, "1")
                 Dim spr = NewSpread(host)
+                ' 空の一覧(アクティブセルが -1)を読み、画面を閉じるときの検証を通ってから読み直す
+                spr.SetData(New LIST_D_JIDO)
+                Assert.True(host.ValidateChildren())
                 spr.SetData(list)
                 Assert.Equal("佐藤 花子", spr.GetStringValue(3, "Name"))
 
